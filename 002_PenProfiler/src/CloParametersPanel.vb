@@ -89,9 +89,9 @@ Public Class CloParametersPanel
     ''' leaves current power unchanged.
     ''' </summary>
     Public Sub SetLedHours(ByVal value As Integer)
-        Me.hoursCTextBox.Text = If(value <> -1, value.ToString(), LanguageStrings.StrNoAvailable.Value(LanguageStrings.CurrentLanguage))
+        Me.hoursCTextBox.Text = If(value <> -1, value.ToString(), LanguageStrings.StrNoAvailable(LanguageStrings.CurrentLanguage))
         If value = -1 Then
-            Me.currPowerCTextBox.Text = LanguageStrings.StrNoAvailable.Value(LanguageStrings.CurrentLanguage)
+            Me.currPowerCTextBox.Text = LanguageStrings.StrNoAvailable(LanguageStrings.CurrentLanguage)
         End If
     End Sub
 
@@ -949,7 +949,7 @@ Public Class CloParametersPanel
         Me.miCTextBox.Text = Me.MF_Anni.ToString("0")
         Me.lmfCTextBox.Text = Me._LMF.ToString("0.00")
         Me.voltageCheckBox.Checked = False
-        Me.currPowerCTextBox.Text = LanguageStrings.StrNoAvailable.Value(LanguageStrings.CurrentLanguage)
+        Me.currPowerCTextBox.Text = LanguageStrings.StrNoAvailable(LanguageStrings.CurrentLanguage)
         SetLedHours(-1)
         Me.dimYesRadioButton.Checked = False
         Me.dimNoRadioButton.Checked = False
@@ -1396,14 +1396,14 @@ Public Class CloParametersPanel
     Private Sub dimHelpLabel_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles dimHelpLabel.MouseEnter
         Dim ctrl As Control = CType(sender, Control)
 
-        ToolTip1.SetToolTip(ctrl, LanguageStrings.StrDimmerationToolTip.Value(LanguageStrings.CurrentLanguage))
+        ToolTip1.SetToolTip(ctrl, LanguageStrings.StrDimmerationToolTip(LanguageStrings.CurrentLanguage))
 
     End Sub
 
     Private Sub yearMaxHelpLabel_Move(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles yearMaxHelpLabel.MouseEnter
         Dim ctrl As Control = CType(sender, Control)
 
-        ToolTip1.SetToolTip(ctrl, LanguageStrings.StrYearMaxToolTip.Value(LanguageStrings.CurrentLanguage))
+        ToolTip1.SetToolTip(ctrl, LanguageStrings.StrYearMaxToolTip(LanguageStrings.CurrentLanguage))
 
     End Sub
 
@@ -1411,14 +1411,14 @@ Public Class CloParametersPanel
     Private Sub tColorHelpLabel_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles tColorHelpLabel.MouseEnter
         Dim ctrl As Control = CType(sender, Control)
 
-        ToolTip1.SetToolTip(ctrl, LanguageStrings.StrTColorToolTip.Value(LanguageStrings.CurrentLanguage))
+        ToolTip1.SetToolTip(ctrl, LanguageStrings.StrTColorToolTip(LanguageStrings.CurrentLanguage))
 
     End Sub
 
     Private Sub productLineHelpLabel_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles productLineHelpLabel.MouseEnter
         Dim ctrl As Control = CType(sender, Control)
 
-        ToolTip1.SetToolTip(ctrl, LanguageStrings.StrProductLineToolTip.Value(LanguageStrings.CurrentLanguage))
+        ToolTip1.SetToolTip(ctrl, LanguageStrings.StrProductLineToolTip(LanguageStrings.CurrentLanguage))
     End Sub
 
     Private Sub preferredSolutionHelpLabel_Move(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -1429,37 +1429,37 @@ Public Class CloParametersPanel
     Private Sub productCodeHelpLabel_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles productCodeHelpLabel.MouseEnter
         Dim ctrl As Control = CType(sender, Control)
 
-        ToolTip1.SetToolTip(ctrl, LanguageStrings.StrProductCodeToolTip.Value(LanguageStrings.CurrentLanguage))
+        ToolTip1.SetToolTip(ctrl, LanguageStrings.StrProductCodeToolTip(LanguageStrings.CurrentLanguage))
     End Sub
 
     Private Sub voltageHelpLabel_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles voltageHelpLabel.MouseEnter
         Dim ctrl As Control = CType(sender, Control)
 
-        ToolTip1.SetToolTip(ctrl, LanguageStrings.StrVoltageToolTip.Value(LanguageStrings.CurrentLanguage))
+        ToolTip1.SetToolTip(ctrl, LanguageStrings.StrVoltageToolTip(LanguageStrings.CurrentLanguage))
     End Sub
 
     Private Sub hDayHelpLabel_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles hDayHelpLabel.MouseEnter
         Dim ctrl As Control = CType(sender, Control)
 
-        ToolTip1.SetToolTip(ctrl, LanguageStrings.StrHDayToolTip.Value(LanguageStrings.CurrentLanguage))
+        ToolTip1.SetToolTip(ctrl, LanguageStrings.StrHDayToolTip(LanguageStrings.CurrentLanguage))
     End Sub
 
     Private Sub fluxHelpLabel_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles fluxHelpLabel.MouseEnter
         Dim ctrl As Control = CType(sender, Control)
 
-        ToolTip1.SetToolTip(ctrl, LanguageStrings.StrFluxToolTip.Value(LanguageStrings.CurrentLanguage))
+        ToolTip1.SetToolTip(ctrl, LanguageStrings.StrFluxToolTip(LanguageStrings.CurrentLanguage))
     End Sub
 
     Private Sub tAmbHelpLabel_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles tAmbHelpLabel.MouseEnter
         Dim ctrl As Control = CType(sender, Control)
 
-        ToolTip1.SetToolTip(ctrl, LanguageStrings.StrTAmbToolTip.Value(LanguageStrings.CurrentLanguage))
+        ToolTip1.SetToolTip(ctrl, LanguageStrings.StrTAmbToolTip(LanguageStrings.CurrentLanguage))
     End Sub
 
     Private Sub manFactorHelpLabel_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles manFactorHelpLabel.MouseEnter
         Dim ctrl As Control = CType(sender, Control)
 
-        ToolTip1.SetToolTip(ctrl, LanguageStrings.StrMaintenanceFactorToolTip.Value(LanguageStrings.CurrentLanguage))
+        ToolTip1.SetToolTip(ctrl, LanguageStrings.StrMaintenanceFactorToolTip(LanguageStrings.CurrentLanguage))
     End Sub
 #End Region
 

@@ -131,9 +131,9 @@ Public Class FormSave
 
     Private Sub cmdOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOk.Click
         ' Any other mode leaves the click without effect.
-        If Me.mode = ralroTix.UsbPenProfiler.ConfigType.ConfigSave Then
+        If Me.mode = ralroTix.UsbPenProfiler.ConfigType.STANDARD_PROFILE Then
             Me.DialogResult = DialogResult.OK
-        ElseIf Me.mode = ralroTix.UsbPenProfiler.ConfigType.CloHours Or Me.mode = ralroTix.UsbPenProfiler.ConfigType.MtpProgramming Then
+        ElseIf Me.mode = ralroTix.UsbPenProfiler.ConfigType.CLO Or Me.mode = ralroTix.UsbPenProfiler.ConfigType.PROFILED_CLO Then
             ' In hours mode the first Ok stores the hours and switches the form to the file name
             ' step. Only a second Ok closes the dialog, so Hours is set before OK is returned.
             If Me.SetHours Then

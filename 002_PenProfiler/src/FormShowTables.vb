@@ -29,44 +29,44 @@ Public Class FormShowTables
         ' 10 rows of 12 values cover indices 0 to 119. The closing line adds 120 and 121, so the
         ' array has 122 entries, matching MAX_SAMPLES.
         For i = 0 To 9
-            T.SelectedText = f.GetMyDiff.Item(j).ToString & ", " & _
-                             f.GetMyDiff.Item(j + 1).ToString & ", " & _
-                             f.GetMyDiff.Item(j + 2).ToString & ", " & _
-                             f.GetMyDiff.Item(j + 3).ToString & ", " & _
-                             f.GetMyDiff.Item(j + 4).ToString & ", " & _
-                             f.GetMyDiff.Item(j + 5).ToString & ", " & _
-                             f.GetMyDiff.Item(j + 6).ToString & ", " & _
-                             f.GetMyDiff.Item(j + 7).ToString & ", " & _
-                             f.GetMyDiff.Item(j + 8).ToString & ", " & _
-                             f.GetMyDiff.Item(j + 9).ToString & ", " & _
-                             f.GetMyDiff.Item(j + 10).ToString & ", " & _
-                             f.GetMyDiff.Item(j + 11).ToString & ", " & vbCrLf
+            T.SelectedText = f.GetMyDiff(j).ToString & ", " & _
+                             f.GetMyDiff(j + 1).ToString & ", " & _
+                             f.GetMyDiff(j + 2).ToString & ", " & _
+                             f.GetMyDiff(j + 3).ToString & ", " & _
+                             f.GetMyDiff(j + 4).ToString & ", " & _
+                             f.GetMyDiff(j + 5).ToString & ", " & _
+                             f.GetMyDiff(j + 6).ToString & ", " & _
+                             f.GetMyDiff(j + 7).ToString & ", " & _
+                             f.GetMyDiff(j + 8).ToString & ", " & _
+                             f.GetMyDiff(j + 9).ToString & ", " & _
+                             f.GetMyDiff(j + 10).ToString & ", " & _
+                             f.GetMyDiff(j + 11).ToString & ", " & vbCrLf
             j += 12
         Next i
         ' j is 120 here. The last value ends with "};" instead of a trailing comma, which closes
         ' the C initializer.
-        T.SelectedText = f.GetMyDiff.Item(j).ToString & ", " & _
-                         f.GetMyDiff.Item(j + 1).ToString & "};" & vbCrLf & vbCrLf
+        T.SelectedText = f.GetMyDiff(j).ToString & ", " & _
+                         f.GetMyDiff(j + 1).ToString & "};" & vbCrLf & vbCrLf
         '
         T.SelectedText = "DeltaFromSunset[MAX_SAMPLES]={" & vbCrLf
         j = 0
         For i = 0 To 9
-            T.SelectedText = f.GetMyDeltaFromSunset.Item(j).ToString & ", " & _
-                             f.GetMyDeltaFromSunset.Item(j + 1).ToString & ", " & _
-                             f.GetMyDeltaFromSunset.Item(j + 2).ToString & ", " & _
-                             f.GetMyDeltaFromSunset.Item(j + 3).ToString & ", " & _
-                             f.GetMyDeltaFromSunset.Item(j + 4).ToString & ", " & _
-                             f.GetMyDeltaFromSunset.Item(j + 5).ToString & ", " & _
-                             f.GetMyDeltaFromSunset.Item(j + 6).ToString & ", " & _
-                             f.GetMyDeltaFromSunset.Item(j + 7).ToString & ", " & _
-                             f.GetMyDeltaFromSunset.Item(j + 8).ToString & ", " & _
-                             f.GetMyDeltaFromSunset.Item(j + 9).ToString & ", " & _
-                             f.GetMyDeltaFromSunset.Item(j + 10).ToString & ", " & _
-                             f.GetMyDeltaFromSunset.Item(j + 11).ToString & ", " & vbCrLf
+            T.SelectedText = f.GetMyDeltaFromSunset(j).ToString & ", " & _
+                             f.GetMyDeltaFromSunset(j + 1).ToString & ", " & _
+                             f.GetMyDeltaFromSunset(j + 2).ToString & ", " & _
+                             f.GetMyDeltaFromSunset(j + 3).ToString & ", " & _
+                             f.GetMyDeltaFromSunset(j + 4).ToString & ", " & _
+                             f.GetMyDeltaFromSunset(j + 5).ToString & ", " & _
+                             f.GetMyDeltaFromSunset(j + 6).ToString & ", " & _
+                             f.GetMyDeltaFromSunset(j + 7).ToString & ", " & _
+                             f.GetMyDeltaFromSunset(j + 8).ToString & ", " & _
+                             f.GetMyDeltaFromSunset(j + 9).ToString & ", " & _
+                             f.GetMyDeltaFromSunset(j + 10).ToString & ", " & _
+                             f.GetMyDeltaFromSunset(j + 11).ToString & ", " & vbCrLf
             j += 12
         Next i
-        T.SelectedText = f.GetMyDeltaFromSunset.Item(j).ToString & ", " & _
-                         f.GetMyDeltaFromSunset.Item(j + 1).ToString & "};" & vbCrLf & vbCrLf
+        T.SelectedText = f.GetMyDeltaFromSunset(j).ToString & ", " & _
+                         f.GetMyDeltaFromSunset(j + 1).ToString & "};" & vbCrLf & vbCrLf
 
         ' Blank lines separate the 122-entry block from the 366-entry block that follows.
         T.SelectedText = vbCrLf & vbCrLf & vbCrLf
@@ -79,52 +79,52 @@ Public Class FormShowTables
         ' 30 rows of 12 values cover indices 0 to 359. The closing line adds 360 to 365, so the
         ' array has 366 entries, matching MAX_SAMPLES.
         For i = 0 To 29
-            T.SelectedText = f.Diff.Item(j).ToString & ", " & _
-                             f.Diff.Item(j + 1).ToString & ", " & _
-                             f.Diff.Item(j + 2).ToString & ", " & _
-                             f.Diff.Item(j + 3).ToString & ", " & _
-                             f.Diff.Item(j + 4).ToString & ", " & _
-                             f.Diff.Item(j + 5).ToString & ", " & _
-                             f.Diff.Item(j + 6).ToString & ", " & _
-                             f.Diff.Item(j + 7).ToString & ", " & _
-                             f.Diff.Item(j + 8).ToString & ", " & _
-                             f.Diff.Item(j + 9).ToString & ", " & _
-                             f.Diff.Item(j + 10).ToString & ", " & _
-                             f.Diff.Item(j + 11).ToString & ", " & vbCrLf
+            T.SelectedText = f.Diff(j).ToString & ", " & _
+                             f.Diff(j + 1).ToString & ", " & _
+                             f.Diff(j + 2).ToString & ", " & _
+                             f.Diff(j + 3).ToString & ", " & _
+                             f.Diff(j + 4).ToString & ", " & _
+                             f.Diff(j + 5).ToString & ", " & _
+                             f.Diff(j + 6).ToString & ", " & _
+                             f.Diff(j + 7).ToString & ", " & _
+                             f.Diff(j + 8).ToString & ", " & _
+                             f.Diff(j + 9).ToString & ", " & _
+                             f.Diff(j + 10).ToString & ", " & _
+                             f.Diff(j + 11).ToString & ", " & vbCrLf
             j += 12
         Next i
         ' j is 360 here. Six values complete the 366 entries.
-        T.SelectedText = f.Diff.Item(j).ToString & ", " & _
-                         f.Diff.Item(j + 1).ToString & ", " & _
-                         f.Diff.Item(j + 2).ToString & ", " & _
-                         f.Diff.Item(j + 3).ToString & ", " & _
-                         f.Diff.Item(j + 4).ToString & ", " & _
-                         f.Diff.Item(j + 5).ToString & "};" & vbCrLf & vbCrLf
+        T.SelectedText = f.Diff(j).ToString & ", " & _
+                         f.Diff(j + 1).ToString & ", " & _
+                         f.Diff(j + 2).ToString & ", " & _
+                         f.Diff(j + 3).ToString & ", " & _
+                         f.Diff(j + 4).ToString & ", " & _
+                         f.Diff(j + 5).ToString & "};" & vbCrLf & vbCrLf
 
         T.SelectedText = "DeltaFormSubset[MAX_SAMPLES]={" & vbCrLf
         j = 0
         For i = 0 To 29
-            T.SelectedText = f.Deltas.Item(j).ToString & ", " & _
-                             f.Deltas.Item(j + 1).ToString & ", " & _
-                             f.Deltas.Item(j + 2).ToString & ", " & _
-                             f.Deltas.Item(j + 3).ToString & ", " & _
-                             f.Deltas.Item(j + 4).ToString & ", " & _
-                             f.Deltas.Item(j + 5).ToString & ", " & _
-                             f.Deltas.Item(j + 6).ToString & ", " & _
-                             f.Deltas.Item(j + 7).ToString & ", " & _
-                             f.Deltas.Item(j + 8).ToString & ", " & _
-                             f.Deltas.Item(j + 9).ToString & ", " & _
-                             f.Deltas.Item(j + 10).ToString & ", " & _
-                             f.Deltas.Item(j + 11).ToString & ", " & vbCrLf
+            T.SelectedText = f.Deltas(j).ToString & ", " & _
+                             f.Deltas(j + 1).ToString & ", " & _
+                             f.Deltas(j + 2).ToString & ", " & _
+                             f.Deltas(j + 3).ToString & ", " & _
+                             f.Deltas(j + 4).ToString & ", " & _
+                             f.Deltas(j + 5).ToString & ", " & _
+                             f.Deltas(j + 6).ToString & ", " & _
+                             f.Deltas(j + 7).ToString & ", " & _
+                             f.Deltas(j + 8).ToString & ", " & _
+                             f.Deltas(j + 9).ToString & ", " & _
+                             f.Deltas(j + 10).ToString & ", " & _
+                             f.Deltas(j + 11).ToString & ", " & vbCrLf
             j += 12
         Next i
         ' j is 360 here. Six values complete the 366 entries.
-        T.SelectedText = f.Deltas.Item(j).ToString & ", " & _
-                         f.Deltas.Item(j + 1).ToString & ", " & _
-                         f.Deltas.Item(j + 2).ToString & ", " & _
-                         f.Deltas.Item(j + 3).ToString & ", " & _
-                         f.Deltas.Item(j + 4).ToString & ", " & _
-                         f.Deltas.Item(j + 5).ToString & "};" & vbCrLf & vbCrLf
+        T.SelectedText = f.Deltas(j).ToString & ", " & _
+                         f.Deltas(j + 1).ToString & ", " & _
+                         f.Deltas(j + 2).ToString & ", " & _
+                         f.Deltas(j + 3).ToString & ", " & _
+                         f.Deltas(j + 4).ToString & ", " & _
+                         f.Deltas(j + 5).ToString & "};" & vbCrLf & vbCrLf
     End Sub
 
     Sub New()

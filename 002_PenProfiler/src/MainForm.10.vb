@@ -13,7 +13,6 @@ Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
 
-    Private Property ConfigModified As Boolean
 
 
     Private Sub ArrangeCloParamsPanelButton()
@@ -490,7 +489,7 @@ Partial Public Class MainForm
             System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.WaitCursor
             ' The name and the standard data must be set before the save phase reads them.
             configName.ConfigNameToWrite = str
-            If mode = UsbPenProfiler.ConfigType.STD Then ComposeStandardData()
+            If mode = UsbPenProfiler.ConfigType.STANDARD_PROFILE Then ComposeStandardData()
             ' non scrivere su penna
             ' vai a salvare e preparati a solo leggere
             PhaseGo(EnumPhase.PHASE_SAVE_FILE)
@@ -541,7 +540,7 @@ Partial Public Class MainForm
 
     Private Function IsCloMode() As Boolean
         ' Only CLO_ECO and CLO_EFF count as CLO. Every other type is handled as non-CLO.
-        Return mode = ConfigType.CLO_ECO Or mode = ConfigType.CLO_EFF
+        Return mode = ConfigType.CLO Or mode = ConfigType.PROFILED_CLO
     End Function
 
     Private Sub DoCmdUpdate(ByVal type_alg As String)
@@ -560,7 +559,7 @@ Partial Public Class MainForm
 
         configName.ConfigNameToWrite = str
 
-        If mode = UsbPenProfiler.ConfigType.STD Then ComposeStandardData()
+        If mode = UsbPenProfiler.ConfigType.STANDARD_PROFILE Then ComposeStandardData()
 
         ' deve scrivere il file sul disco
         ' scrivere sulla penna
@@ -588,7 +587,7 @@ Partial Public Class MainForm
 
         Dim path As String
 
-        If mode = UsbPenProfiler.ConfigType.STD Then
+        If mode = UsbPenProfiler.ConfigType.STANDARD_PROFILE Then
             path = STD_SAVING_PATH
         ElseIf Me.IsCloMode Then
             path = CLO_SAVING_PATH

@@ -267,7 +267,7 @@ Partial Public Class MainForm
 
 			Dim fpath As String = Path & filename & CONF_EXT
 
-			If mode = ralroTix.UsbPenProfiler.ConfigType.NoConfig Then
+			If mode = ralroTix.UsbPenProfiler.ConfigType.STANDARD_PROFILE Then
 				Using myStream As New FileStream(fpath, FileMode.Create)
 					Dim sc As New System.Runtime.Serialization.StreamingContext(Runtime.Serialization.StreamingContextStates.File)
 					Dim formatter As New SoapFormatter(Nothing, sc)
@@ -383,7 +383,7 @@ Partial Public Class MainForm
 	End Sub
 
 	Private Sub CmdArchivio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdArchivio.Click
-		If mode = ralroTix.UsbPenProfiler.ConfigType.NoConfig Then
+		If mode = ralroTix.UsbPenProfiler.ConfigType.STANDARD_PROFILE Then
 			PhaseGo(EnumPhase.PHASE_IMPORT_CONFIGURATION)
 		Else
 			If IsCloMode() Then

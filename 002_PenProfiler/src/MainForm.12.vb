@@ -411,7 +411,7 @@ Partial Public Class MainForm
         ' An incompatible pen in standard mode drops the current profile for the defaults. In CLO
         ' mode it goes back to mode selection. In any other mode only the window is re-enabled.
         If Not CheckPenCompatibility() Then
-            If mode = ralroTix.UsbPenProfiler.ConfigType.vbProfileFile Then
+            If mode = ralroTix.UsbPenProfiler.ConfigType.STANDARD_PROFILE Then
                 Using myMsgBox As New QuanorexMessageBox
                     myMsgBox.Header = ""
                     myMsgBox.Msg = LanguageStrings.StrProfileNotCompatible(LanguageStrings.CurrentLanguage)
@@ -515,7 +515,7 @@ Partial Public Class MainForm
 
         ' A standard profile goes straight to management with editing off. A CLO configuration
         ' goes to the read-only parameters view.
-        If mode = ralroTix.UsbPenProfiler.ConfigType.vbProfileFile Then
+        If mode = ralroTix.UsbPenProfiler.ConfigType.STANDARD_PROFILE Then
             InvertiCoordinateMAC(True)
             modificationEnabled = False
             PhaseGo(EnumPhase.PHASE_SHOW_MANAGEMENT)
@@ -617,7 +617,7 @@ Partial Public Class MainForm
 
     Private Sub SelectStandardModeButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles standardModeButton.Click
         backButtonMode = BackButtonModeEnum.BackToSelectionModeMenu
-        mode = ralroTix.UsbPenProfiler.ConfigType.vbProfileFile
+        mode = ralroTix.UsbPenProfiler.ConfigType.STANDARD_PROFILE
         modificationEnabled = False
 
         ComposeDefault()
@@ -735,7 +735,7 @@ Partial Public Class MainForm
 
 
     Private Sub CloMenuPCButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cloMenuPCButton.Click
-        mode = ralroTix.UsbPenProfiler.ConfigType.cloFile
+        mode = ralroTix.UsbPenProfiler.ConfigType.CLO
         ' This flag tells the import step that the CLO configuration comes from the PC and not
         ' from the pen.
         readCloFromPC = True

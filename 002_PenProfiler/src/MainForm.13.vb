@@ -7,7 +7,7 @@ Partial Public Class MainForm
 
     Private Sub CloMenuFileButton_Click(ByVal sender As Object, ByVal e As EventArgs) _
     Handles cloMenuNewButton.Click
-        mode = UsbPenProfiler.ConfigType.CloConfigPenMode
+        mode = UsbPenProfiler.ConfigType.CLO
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             Dim fileName As String = OpenFileDialog1.FileName
             ' Cleared first because the check fills the same list.
@@ -17,7 +17,7 @@ Partial Public Class MainForm
             If CheckEncryptedFile(fileName, dummy, True, key) Then
                 LoadCloConfigFileDlg(fileName)
             Else
-                mode = UsbPenProfiler.ConfigType.StandardPenMode
+                mode = UsbPenProfiler.ConfigType.STANDARD_PROFILE
                 LoadStdProfileFile(fileName)
             End If
         End If
@@ -63,7 +63,7 @@ Partial Public Class MainForm
                 count += 1
                 ComposeSunFiles()
                 ' mode changes only for dimming files; otherwise it keeps its previous value.
-                mode = UsbPenProfiler.ConfigType.CloDimmingPenMode
+                mode = UsbPenProfiler.ConfigType.PROFILED_CLO
                 setFirstTab = True
             End If
             LoadCloConfiguration()
@@ -387,7 +387,7 @@ Partial Public Class MainForm
                 Myprofiles(0) = cloSaveData.OptmizerInput.myProfileFile
                 MyMappoint = cloSaveData.OptmizerInput.MyMappoint
                 ComposeSunFiles()
-                mode = UsbPenProfiler.ConfigType.CloDimmingPenMode
+                mode = UsbPenProfiler.ConfigType.PROFILED_CLO
                 setFirstTab = True
             End If
             ' A stored product code selects the product-code input phase; an empty one selects

@@ -199,7 +199,7 @@ Partial Public Class MainForm
                     cloParamsTable.GetProductLine(cloConfig.ProductLineID)
                     ' Narrows the lines to the configuration's own line, so productLines ends with
                     ' exactly one entry keyed by ProductLineID.
-                    InputParam.ProductLines = cloParamsTable.ProductLine(cloConfig.ProductLineID)
+                    InputParam.ProductLines = cloParamsTable.SelectedProductLine(cloConfig.ProductLineID)
                     Dim cdic As New CDictionary(Of UInt16, String)
                     ' Expects ProductLine to return at least one name.
                     cdic.Add(cloConfig.ProductLineID, InputParam.ProductLines(0))
@@ -207,7 +207,7 @@ Partial Public Class MainForm
                 Else
                     ' With no web list, the line ID's own digits serve as its display name.
                     cloParamsTable.SetProductLineUSB(cloConfig.ProductLineID)
-                    InputParam.ProductLines = cloParamsTable.ProductLine(cloConfig.ProductLineID)
+                    InputParam.ProductLines = cloParamsTable.SelectedProductLine(cloConfig.ProductLineID)
 
                     Dim cdic As New CDictionary(Of UInt16, String)
                     cdic.Add(cloConfig.ProductLineID, cloConfig.ProductLineID.ToString)

@@ -54,8 +54,8 @@ Partial Public Class MainForm
                     ' KPB 4909/IT/CMS: this choice allows the user to configure the
                     ' dimming profile with a different DB when saved profile is inconsistent
                     If unmatchedDb And
-                       (mode = ralroTix.UsbPenProfiler.ConfigType.ConfigTypeCloPriority Or
-                        mode = ralroTix.UsbPenProfiler.ConfigType.ConfigTypeSaveEnergy) Then
+                       (mode = ralroTix.UsbPenProfiler.ConfigType.CLO Or
+                        mode = ralroTix.UsbPenProfiler.ConfigType.PROFILED_CLO) Then
 
                         ' A manual change in CloPriority or SaveEnergy mode clears the unmatched
                         ' DB flag so the edited profile is kept.

@@ -331,9 +331,9 @@ Partial Public Class MainForm
                 ' readCloFromPC is cleared on every CLO menu entry, so the back target is the
                 ' strategy selection only when the flag was set after that entry.
                 If readCloFromPC Then
-                    backButtonMode = BackButtonModeEnum.BackToStrategySelection
+                    backButtonMode = BackButtonModeEnum.BackToCloMenuTab
                 Else
-                    backButtonMode = BackButtonModeEnum.BackToFindProductCodeMenu
+                    backButtonMode = BackButtonModeEnum.BackToCloNewConfigMenu
                 End If
                 toolstripLordalorButton.Visible = False
                 toolstripLordalorButton.Text = StrBackToNewConfigurationMenu(CurrentLanguage)
@@ -348,9 +348,9 @@ Partial Public Class MainForm
                 SendMessage(Me.Handle.ToInt32, WM_SETREDRAW, 0, 0)
                 cloParamsTable.Mode = CloParametersPanelMode.FindProductMode
                 If readCloFromPC Then
-                    backButtonMode = BackButtonModeEnum.BackToStrategySelection
+                    backButtonMode = BackButtonModeEnum.BackToCloMenuTab
                 Else
-                    backButtonMode = BackButtonModeEnum.BackToFindProductCodeMenu
+                    backButtonMode = BackButtonModeEnum.BackToCloNewConfigMenu
                 End If
                 toolstripLordalorButton.Visible = False
                 toolstripLordalorButton.Text = StrBackToNewConfigurationMenu(CurrentLanguage)
@@ -449,7 +449,7 @@ Partial Public Class MainForm
                 SetQuanorexTabVisibleProperty(False)
                 toolstripLordalorButton.Visible = False
                 ' Without a ready pen the program id label is blanked so a stale id is not shown.
-                If penDrive.Status <> ConnectionStatus.CON_READY Then
+                If penDrive.Status <> ConnectionStatus.Connected Then
                     LprogId.Text = ""
                     LprogId.Refresh()
                 End If
@@ -494,7 +494,7 @@ Partial Public Class MainForm
                 dimHelpLabel2.Visible = False
                 toolstripLordalorButton.Visible = False
                 SetQuanorexTabVisibleProperty(False)
-                If penDrive.Status <> ConnectionStatus.CON_READY Then
+                If penDrive.Status <> ConnectionStatus.Connected Then
                     LprogId.Text = ""
                     LprogId.Refresh()
                 End If

@@ -142,7 +142,7 @@ Partial Public Class MainForm
     ''' Runs on every text change, so retranslating the buttons also repositions them.
     ''' </summary>
     Private Sub DimProfilesButtons_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmdUpdate.TextChanged, cmdSave.TextChanged, cmdBack.TextChanged, cmdArchivio.TextChanged
-        If Me.mode = ConfigType.Guzzini Then
+        If Me.mode = ConfigType.STANDARD_PROFILE Then
             Dim Parent As Control = cmdUpdate.Parent
             ' Keeps a 15 pixel edge on each side and splits the remaining space into three equal
             ' gaps between the four buttons. For example, a 630 wide parent with four 100 wide
@@ -160,7 +160,7 @@ Partial Public Class MainForm
     Private Sub CloParamsTable_DimmerationSelected(ByVal sender As Object, ByVal e As BooleanFieldSelectedEventArgs) Handles cloParamsTable.DimmerationSelected
         If Me.mode <> ConfigType.None Then
             'If the mode is not none setCurrentMode to CloMode (to reload everything)
-            Me.mode = If(cloParamsTable.Dimmeration = True, ConfigType.CloDim, ConfigType.Clo)
+            Me.mode = If(cloParamsTable.Dimmeration = True, ConfigType.PROFILED_CLO, ConfigType.Clo)
         End If
         cloParamsOkButton.Enabled = cloParamsTable.CheckParameters
         ConfigModified = True
@@ -310,7 +310,7 @@ Partial Public Class MainForm
     End Sub
     Private Sub ArrangeQuanorexTabs()
         Dim width As Integer = 0
-        If mode = ConfigType.Guzzini Then
+        If mode = ConfigType.STANDARD_PROFILE Then
             For Each b As LordalorButton In quanorexTabs
                 width += b.Width + MINUTE_GRANA
             Next
@@ -325,7 +325,7 @@ Partial Public Class MainForm
                 b.Location = New Point(x + point, 1)
                 point += b.Width + MINUTE_GRANA
             Next
-        ElseIf mode = ConfigType.Clo Or mode = ConfigType.CloDim Then
+        ElseIf mode = ConfigType.Clo Or mode = ConfigType.PROFILED_CLO Then
             width = quanorexTab1.Width + MINUTE_GRANA + quanorexTab5.Width
             Dim x As Integer = (Me.toolStripPanel.Width - width) / 2
 
@@ -402,7 +402,7 @@ Partial Public Class MainForm
 
         Thread.Sleep(1000)
         Me.calcCurrPower = False
-        If (mode = ConfigType.Guzzini) Then
+        If (mode = ConfigType.STANDARD_PROFILE) Then
             UpdateStatus(EnumStatus.ST_MANAGEMENT)
         Else
             If Me.IsCloMode Then
@@ -456,7 +456,7 @@ Partial Public Class MainForm
 
                 flagRet = False
 
-            ElseIf Me.mode = ConfigType.Guzzini Then
+            ElseIf Me.mode = ConfigType.STANDARD_PROFILE Then
 
                 ' Without midnight support, a Guzzini configuration is accepted only when the
                 ' fourth midnight box alone is checked and no profile switches off (dimming value
@@ -491,7 +491,7 @@ Partial Public Class MainForm
 
                 flagRet = False
 
-            ElseIf Me.mode = ConfigType.Guzzini Then
+            ElseIf Me.mode = ConfigType.STANDARD_PROFILE Then
 
                 ' Without CLO support, a Guzzini configuration is rejected if any profile holds a
                 ' zero dimming value anywhere.
@@ -551,9 +551,9 @@ Partial Public Class MainForm
         ' empty. The other slots are not checked in CLO modes.
         For i As Integer = 0 To Me.myProfiles.Length - 1
 
-            If Me.myProfiles(i) Is Nothing And Me.mode = ConfigType.Guzzini Then
+            If Me.myProfiles(i) Is Nothing And Me.mode = ConfigType.STANDARD_PROFILE Then
                 Return False
-            ElseIf i = 0 And Me.myProfiles(i) Is Nothing And Me.mode = ConfigType.CloDim Then
+            ElseIf i = 0 And Me.myProfiles(i) Is Nothing And Me.mode = ConfigType.PROFILED_CLO Then
                 Return False
             ElseIf i = 0 And Not Me.myProfiles(i) Is Nothing And Me.mode = ConfigType.Clo Then
                 Return False

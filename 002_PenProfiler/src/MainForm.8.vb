@@ -11,7 +11,7 @@ Partial Public Class MainForm
 
         Dim i As Integer
 
-        If mode = UsbPenProfiler.ConfigType.StandardMode Then
+        If mode = UsbPenProfiler.ConfigType.STANDARD_PROFILE Then
             configName.ConfigName = "DEFAULT"
         End If
 
@@ -20,7 +20,7 @@ Partial Public Class MainForm
         ' leaves the rest Nothing, and ComposeProfiles skips those.
         ReDim Myprofiles(3)
 
-        If mode = UsbPenProfiler.ConfigType.StandardMode Then
+        If mode = UsbPenProfiler.ConfigType.STANDARD_PROFILE Then
             For i = 0 To 2
                 ' costruzione valori di default
                 Dim Myprofile As New ProfileFile
@@ -63,7 +63,7 @@ Partial Public Class MainForm
             ' slot of the array.
             Myprofiles(i) = Myprofile10
 
-        ElseIf mode = UsbPenProfiler.ConfigType.StreetwareMode Then
+        ElseIf mode = UsbPenProfiler.ConfigType.PROFILED_CLO Then
             Dim myProfile As New ProfileFile()
             myProfile.IntervalNum = 1
             myProfile.MinuteDuration(0) = 0
@@ -114,12 +114,12 @@ Partial Public Class MainForm
 
         Dim p As Integer
 
-        If mode = UsbPenProfiler.ConfigType.StreetwareMode Then
+        If mode = UsbPenProfiler.ConfigType.PROFILED_CLO Then
             ' In Streetware mode only slot 0 is rebuilt, and the other slots keep whatever they
             ' held.
             Myprofiles(0) = New ProfileFile
 
-        ElseIf mode = UsbPenProfiler.ConfigType.StandardMode Then
+        ElseIf mode = UsbPenProfiler.ConfigType.STANDARD_PROFILE Then
             ' Standard mode rebuilds every slot, so ComposeProfiles finds none of them Nothing.
             For p = 0 To Myprofiles.Length - 1
                 Myprofiles(p) = New ProfileFile
@@ -582,12 +582,12 @@ nextelement:
 
         ' Any type text other than "Standard" is opened as a CLO configuration.
         If configType = "Standard" Then
-            mode = UsbPenProfiler.ConfigType.StandardMode
+            mode = UsbPenProfiler.ConfigType.STANDARD_PROFILE
         Else
-            mode = UsbPenProfiler.ConfigType.CloMode
+            mode = UsbPenProfiler.ConfigType.CLO
         End If
 
-        If mode = UsbPenProfiler.ConfigType.StandardMode Then
+        If mode = UsbPenProfiler.ConfigType.STANDARD_PROFILE Then
             ' The path parts are joined with no separator, so STD_SAVING_PATH and CLO_SAVING_PATH
             ' must end with one.
             LoadStdProfileFile(STD_SAVING_PATH & configId & CONF_EXT)

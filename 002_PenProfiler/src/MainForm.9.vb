@@ -454,7 +454,7 @@ Partial Public Class MainForm
                             DimPE.MinValue = 2
                         End If
                         DimPE.MyMinutesValue = MinuteDuration(i)
-                        AddHandler DimPE.MyRemoved, AddressOf DimPanelEdit_Removed1B
+                        AddHandler DimPE.MyRemoved, AddressOf DimPanelEdit1_MyRemovedSx
                         AddHandler DimPE.MyValueChanged, AddressOf DimPanelEdit_Changed
                         AddHandler DimPE.MyMinutesValueChanged, AddressOf DimPanelEdit_Changed
                         panelFlow.Controls.Add(DimPE)
@@ -472,7 +472,7 @@ Partial Public Class MainForm
                             DimPE4.MinValue = 2
                         End If
                         DimPE4.MyMinutesValue = MinuteDuration(i)
-                        AddHandler DimPE4.MyRemoved, AddressOf DimPanelEdit_Removed2B
+                        AddHandler DimPE4.MyRemoved, AddressOf DimPanelEdit1_MyRemovedDx
                         AddHandler DimPE4.MyValueChanged, AddressOf DimPanelEdit_Changed
                         AddHandler DimPE4.MyMinutesValueChanged, AddressOf DimPanelEdit_Changed
                         changeFlow.Controls.Add(DimPE4)
@@ -722,7 +722,7 @@ Partial Public Class MainForm
                         ' Panels here can never be removed, even though a MyRemoved handler is
                         ' attached.
                         DimPE.DisableRemove()
-                        AddHandler DimPE.MyRemoved, AddressOf DimPanelEdit_Removed1
+                        AddHandler DimPE.MyRemoved, AddressOf DimPanelEdit1_MyRemovedSx
                         AddHandler DimPE.MyValueChanged, AddressOf DimPanelEdit_Changed
                         AddHandler DimPE.MyMinutesValueChanged, AddressOf DimPanelEdit_Changed
                         panelFlow.Controls.Add(DimPE)
@@ -738,7 +738,7 @@ Partial Public Class MainForm
                         End If
                         DimPE4.MyMinutesValue = MinuteDuration(i)
                         DimPE4.DisableRemove()
-                        AddHandler DimPE4.MyRemoved, AddressOf DimPanelEdit_Removed2
+                        AddHandler DimPE4.MyRemoved, AddressOf DimPanelEdit1_MyRemovedDx
                         AddHandler DimPE4.MyValueChanged, AddressOf DimPanelEdit_Changed
                         AddHandler DimPE4.MyMinutesValueChanged, AddressOf DimPanelEdit_Changed
                         changeFlow.Controls.Add(DimPE4)

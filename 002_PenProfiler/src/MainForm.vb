@@ -265,4 +265,85 @@ Partial Public Class MainForm
     ''' keeps that memory until finalization.
     ''' </summary>
     Private offScreenBmp As Bitmap
+
+    Public Sub New()
+        InitializeComponent()
+
+        APP_PATH = AppDomain.CurrentDomain.BaseDirectory
+        ' Archives under the user's application data, one folder per kind; callers append name & CONF_EXT
+        Dim dataPath As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), Application.ProductName)
+        STD_SAVING_PATH = IO.Path.Combine(dataPath, "Standard") & IO.Path.DirectorySeparatorChar
+        CLO_SAVING_PATH = IO.Path.Combine(dataPath, "CLO") & IO.Path.DirectorySeparatorChar
+        IO.Directory.CreateDirectory(STD_SAVING_PATH)
+        IO.Directory.CreateDirectory(CLO_SAVING_PATH)
+        COORDINATES_PATH = IO.Path.Combine(APP_PATH, "Coordinates")
+        CONF_EXT = ".xml"
+        key = System.Text.Encoding.ASCII.GetBytes("PenProf1")
+        quanorexRedColor = Color.FromArgb(230, 54, 44)
+        quanorexGrayColor = Color.FromArgb(240, 240, 240)
+        first = True
+        appVersion = Reflection.Assembly.GetExecutingAssembly().GetName().Version
+        mySize = Me.Size
+        dummy = New ArrayList
+        cloResultIndex = New ArrayList
+        cloResultTypeAlg = New ArrayList
+        quanorexTabs = {quanorexTab1, quanorexTab2, quanorexTab3, quanorexTab4, quanorexTab5}
+        midnightCheckBoxes = {midnightCheckBox1, midnightCheckBox2, midnightCheckBox3, midnightCheckBox4}
+        _currTabPage = {TabPage1, TabPage2, TabPage3, TabPage4}
+        tabPages = {TabPage1, TabPage2, TabPage3, TabPage4, TabPage5, TabPage1b, TabPage2b, TabPage3b, TabPage4b}
+        flows = {Flow1, Flow2, Flow3, Flow4}
+        flowsDXb = {FlowDX1b, FlowDX2b, FlowDX3b, FlowDx4b}
+        flowsSXb = {FlowSX1b, FlowSX2b, FlowSX3b, FlowSX4b}
+        PreviuosDim = New Integer(3)() {}
+        dimmer_value = New Integer(5) {}
+        temp_minute_duration = New Integer(5) {}
+        MinuteDuration = New Integer(4) {}
+        _diff = New UShort(YEAR_DAYS - 1) {}
+        _deltas = New UShort(YEAR_DAYS - 1) {}
+        MyAdditionalInfo.Init()
+
+        penDrive = New ralroTix.UsbPenProfiler(My.Settings.PenFolder)
+        AddHandler penDrive.Connecting, AddressOf Handler_UsbPenProfilerConnecting
+        AddHandler penDrive.Connected, AddressOf Handler_UsbPenProfilerConnected
+        AddHandler penDrive.Disconnected, AddressOf Handler_UsbPenProfilerDisconnected
+        AddHandler penDrive.ReadDone, AddressOf Handler_UsbPenProfilerReadDone
+        AddHandler penDrive.WriteVerifying, AddressOf Handler_UsbPenProfilerWriteVerifying
+        AddHandler penDrive.WriteDone, AddressOf Handler_UsbPenProfilerWriteDone
+        AddHandler penDrive.EraseDone, AddressOf Handler_UsbPenProfilerEraseDone
+        AddHandler penDrive.Error, AddressOf Handler_UsbPenProfilerError
+        updateManager = New QuanorexUpdateManager(Me, CheckEvvanixReg())
+
+        For Each b As Glass.GlassButton In {cmdIta, cmdFra, cmdEng, cmdGer, cmdSpa}
+            AddHandler b.Click, AddressOf cmdLanguage_Click
+        Next
+        For Each t As MultiTrackbar.Mtrackbar6 In {Mtrackbar61, Mtrackbar62, Mtrackbar63, Mtrackbar64}
+            AddHandler t.Scrolling, AddressOf Mtrackbar_Scrolling
+        Next
+        For Each b As Glass.GlassButton In {AddSx1b, AddSx2b, AddSx3b, AddSx4b}
+            AddHandler b.Click, AddressOf AddSx_Click
+        Next
+        For Each b As Glass.GlassButton In {addDx1b, AddDx2b, AddDx3b, AddDx4b}
+            AddHandler b.Click, AddressOf AddDx_Click
+        Next
+        AddHandler Me.Load, AddressOf Form1_Load
+        AddHandler Me.MouseDown, AddressOf Form1_MouseDown
+        AddHandler Me.MouseClick, AddressOf Form1_Click
+        AddHandler Me.MouseMove, AddressOf Panel2_MouseMove
+        AddHandler Me.Resize, AddressOf Form1_Resize
+        AddHandler cloInputParamsTabPage.Resize, AddressOf CloInputParamsTabPage_Resize
+        AddHandler productSelectionTabPage.Resize, AddressOf ProductSelectionTabPage_Resize
+        AddHandler selectModeTabPage.Resize, AddressOf SelectModeTabPage_Resize
+        AddHandler importConfigTabPage.Resize, AddressOf ImportConfigTabPage_Resize
+        AddHandler cloMenuTabPage.Resize, AddressOf CloMenuTabPage_Resize
+        AddHandler languageTabPage.Resize, AddressOf LanguageTabPage_Resize
+        AddHandler TabControl1.SelectedIndexChanged, AddressOf Handler_TabControl1SelectedIndexChanged
+
+        PhaseGo(EnumPhase.PHASE_LANGUAGE_CHOICE)
+    End Sub
+
+    <STAThread()>
+    Public Shared Sub Main()
+        Application.EnableVisualStyles()
+        Application.Run(New MainForm())
+    End Sub
 End Class
