@@ -93,8 +93,11 @@ Namespace Global.CForms
                 End Select
                 If ec.Control.Bounds <> b Then ec.Control.Bounds = b
                 ' A row above the first one shown would lie over the header.
-                Dim shown As Boolean = (top Is Nothing OrElse ec.Row >= top.Index) AndAlso cell.Bottom <= ClientSize.Height
-                If ec.Control.Visible <> shown Then ec.Control.Visible = shown
+                Dim shown As Boolean = top Is Nothing OrElse ec.Row >= top.Index
+                If ec.Control.Visible <> shown Then
+                    ec.Control.Visible = shown
+                    If shown Then ec.Control.BringToFront()
+                End If
             Next
         End Sub
 

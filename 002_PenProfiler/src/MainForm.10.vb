@@ -539,7 +539,7 @@ Partial Public Class MainForm
     End Function
 
     Private Function IsCloMode() As Boolean
-        ' Only CLO_ECO and CLO_EFF count as CLO. Every other type is handled as non-CLO.
+        ' Only CLO and PROFILED_CLO count as CLO. Every other type is handled as non-CLO.
         Return mode = ConfigType.CLO Or mode = ConfigType.PROFILED_CLO
     End Function
 

@@ -52,9 +52,9 @@ Public Module NativeMethods
     ''' Fills two buffers of 366 Int32, one per day from 1 January of a leap year: the first with the
     ''' minutes from sunrise to sunset, the second with the minutes from sunset to midnight, in local
     ''' time. The place comes as MappointFile stores it: north latitude, east longitude and the offset
-    ''' to UTC carry the signs -, + and - (Rome, UTC+1: 41 54, -12 29, -1). Sunrise and sunset are the
-    ''' sun's centre at zenith 90.833 degrees; with no sunset the day is 1440 minutes long, with no
-    ''' sunrise 0, and the sun is then taken to set at local solar noon.
+    ''' to UTC carry the signs +, - and - (Rome, UTC+1: 41 54, -12 29, -1). Sunrise and sunset are the
+    ''' sun's centre at zenith 90.833 degrees. A day with no sunset is 1440 minutes long and ends at
+    ''' midnight; a day with no sunrise is 0 minutes long, at solar noon.
     ''' </summary>
     Public Sub GetSunData(ByVal daylightBuf As IntPtr, ByVal sunsetToMidnightBuf As IntPtr, ByVal latDeg As Integer, ByVal latMin As Integer, ByVal longDeg As Integer, ByVal longMin As Integer, ByVal offsetToUtc As Integer)
         Const RAD As Double = Math.PI / 180.0
@@ -81,8 +81,9 @@ Public Module NativeMethods
             Dim noonLocal As Double = 720.0 - 4.0 * lngEast - eqTime + utcToLocalMin
             Dim sunset As Integer = CInt(Math.Round(noonLocal + halfDay))
             Dim daylight As Integer = CInt(Math.Round(2.0 * halfDay))
-            ' A sunset past midnight or before the previous one counts from that day's midnight.
+            ' Kept within 0..1439 should the local sunset fall past midnight.
             Dim toMidnight As Integer = ((1440 - sunset) Mod 1440 + 1440) Mod 1440
+            If daylight = 1440 Then toMidnight = 0
             Marshal.WriteInt32(daylightBuf, (day - 1) * 4, daylight)
             Marshal.WriteInt32(sunsetToMidnightBuf, (day - 1) * 4, toMidnight)
         Next
