@@ -510,11 +510,11 @@ Partial Public Class MainForm
 
 		If f.ShowDialog() = DialogResult.OK Then
 
-			Tlat_degree.Text = f.latdegree
-			Tlat_minutes.Text = f.latseconds
-			Tlong_degree.Text = f.longdegree
-			Tlong_minutes.Text = f.longseconds
-			Toffset.Text = f.UTCvalue
+			Tlat_degree.Value = f.latdegree
+			Tlat_minutes.Value = f.latseconds
+			Tlong_degree.Value = f.longdegree
+			Tlong_minutes.Value = f.longseconds
+			Toffset.Value = f.UTCvalue
 		End If
 	End Sub
 

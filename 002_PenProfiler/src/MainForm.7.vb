@@ -37,9 +37,9 @@ Partial Public Class MainForm
             ' shorter than four characters makes Substring throw.
             prdcode = cpiBasicConfig.OutputData(cloIndex).ralroTixProductCode.ToString().Substring(0,4)
         elseIf cloTypeAlg = "CPI_EFF" Then
-            prdCode = cloConfigEff.OutputData(cloIndex).ralroTixProductCode.ToString()
-        elseIf cloTypeAlg = "CLO_EFF" Then
             prdCode = cpiConfigEff.OutputData(cloIndex).ralroTixProductCode.ToString()
+        elseIf cloTypeAlg = "CLO_EFF" Then
+            prdCode = cloConfigEff.OutputData(cloIndex).ralroTixProductCode.ToString()
         elseIf cloTypeAlg = "STANDARD_EFF" Then
             prdcode = cpiBasicConfigEff.OutputData(cloIndex).ralroTixProductCode.ToString().Substring(0,4)
         End If
@@ -469,7 +469,7 @@ Partial Public Class MainForm
                     'Setta nei profili lo spegnimento come "all'alba" della notte successiva
                     ComposeProfiles()
                     For Each prof As ProfileFile In Me.myProfiles
-                        For j As Integer = 0 To prof.IntervalNum - 1
+                        For j As Integer = 0 To (prof.IntervalNum And &H7F) - 1
                             If prof.DimmingValue(j) = 0.0 Then
                                 flagRet = False
                                 Exit For
@@ -494,13 +494,13 @@ Partial Public Class MainForm
             ElseIf Me.mode = ConfigType.STANDARD_PROFILE Then
 
                 ' Without CLO support, a Guzzini configuration is rejected if any profile holds a
-                ' zero dimming value anywhere.
+                ' zero dimming value in any of its intervals.
                 ComposeProfiles()
 
                 For Each prof As ProfileFile In myProfiles
-                    For Each dimVal As Byte In prof.DimmingValue
+                    For j As Integer = 0 To (prof.IntervalNum And &H7F) - 1
 
-                        If dimVal = 0.0 Then
+                        If prof.DimmingValue(j) = 0.0 Then
                             flagRet = False
                             Exit For
                         End If

@@ -443,13 +443,13 @@ nextelement:
 
     Private Sub LoadMappoint()
 
-        Tlat_degree.Text = MyMappoint.LatitudeDegree.ToString()
-        Tlat_minutes.Text = MyMappoint.LatitudeMinutes.ToString()
+        Tlat_degree.Value = MyMappoint.LatitudeDegree
+        Tlat_minutes.Value = MyMappoint.LatitudeMinutes
 
-        Tlong_degree.Text = MyMappoint.LongitudeDegree.ToString()
-        Tlong_minutes.Text = MyMappoint.LongitudeMinutes.ToString()
+        Tlong_degree.Value = MyMappoint.LongitudeDegree
+        Tlong_minutes.Value = MyMappoint.LongitudeMinutes
 
-        Toffset.Text = MyMappoint.OffsetToUTC.ToString()
+        Toffset.Value = MyMappoint.OffsetToUTC
 
 
     End Sub

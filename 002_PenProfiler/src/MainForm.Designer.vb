@@ -1084,7 +1084,7 @@ Partial Class MainForm
         '
         'DimPanelEdit2_1b
         '
-        Me.DimPanelEdit2_1b.AutoSize = True
+        Me.DimPanelEdit2_1b.AutoSize = False
         Me.DimPanelEdit2_1b.DisableMinChanges = False
         Me.DimPanelEdit2_1b.Location = New System.Drawing.Point(3, 3)
         Me.DimPanelEdit2_1b.MinValue = 0
@@ -1111,7 +1111,7 @@ Partial Class MainForm
         '
         'DimPanelEdit1_1b
         '
-        Me.DimPanelEdit1_1b.AutoSize = True
+        Me.DimPanelEdit1_1b.AutoSize = False
         Me.DimPanelEdit1_1b.DisableMinChanges = False
         Me.DimPanelEdit1_1b.Location = New System.Drawing.Point(292, 3)
         Me.DimPanelEdit1_1b.MinValue = 0
@@ -1296,7 +1296,7 @@ Partial Class MainForm
         '
         'DimPanelEdit2_2b
         '
-        Me.DimPanelEdit2_2b.AutoSize = True
+        Me.DimPanelEdit2_2b.AutoSize = False
         Me.DimPanelEdit2_2b.DisableMinChanges = False
         Me.DimPanelEdit2_2b.Location = New System.Drawing.Point(3, 3)
         Me.DimPanelEdit2_2b.MinValue = 0
@@ -1322,7 +1322,7 @@ Partial Class MainForm
         '
         'DimPanelEdit1_2b
         '
-        Me.DimPanelEdit1_2b.AutoSize = True
+        Me.DimPanelEdit1_2b.AutoSize = False
         Me.DimPanelEdit1_2b.DisableMinChanges = False
         Me.DimPanelEdit1_2b.Location = New System.Drawing.Point(292, 3)
         Me.DimPanelEdit1_2b.MinValue = 0
@@ -1494,7 +1494,7 @@ Partial Class MainForm
         '
         'DimPanelEdit2_3b
         '
-        Me.DimPanelEdit2_3b.AutoSize = True
+        Me.DimPanelEdit2_3b.AutoSize = False
         Me.DimPanelEdit2_3b.DisableMinChanges = False
         Me.DimPanelEdit2_3b.Location = New System.Drawing.Point(3, 3)
         Me.DimPanelEdit2_3b.MinValue = 0
@@ -1520,7 +1520,7 @@ Partial Class MainForm
         '
         'DimPanelEdit1_3b
         '
-        Me.DimPanelEdit1_3b.AutoSize = True
+        Me.DimPanelEdit1_3b.AutoSize = False
         Me.DimPanelEdit1_3b.DisableMinChanges = False
         Me.DimPanelEdit1_3b.Location = New System.Drawing.Point(292, 3)
         Me.DimPanelEdit1_3b.MinValue = 0

@@ -1,0 +1,207 @@
+Imports System.Collections
+Imports System.Collections.Generic
+Imports System.IO
+Imports System.Reflection
+Imports PenProfiler
+Imports ralroTix
+
+''' <summary>
+''' CLO jobs through MainForm's own code: a configuration saved by SaveFile loads back through
+''' LoadCloConfigFileDlg, the results' consumption factor for a dimming profile, and the catalogue
+''' link of the efficient rows.
+''' </summary>
+Public Class CloJobTests
+
+    Private Shared ReadOnly LineIds As UShort() = {101, 102}
+
+    Private Shared Function Member(ByVal name As String) As MemberInfo
+        Return GetType(MainForm).GetMember(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)(0)
+    End Function
+
+    Private Shared Sub SetField(ByVal f As MainForm, ByVal name As String, ByVal value As Object)
+        DirectCast(Member(name), FieldInfo).SetValue(f, value)
+    End Sub
+
+    Private Shared Function GetField(ByVal f As MainForm, ByVal name As String) As Object
+        Return DirectCast(Member(name), FieldInfo).GetValue(f)
+    End Function
+
+    Private Shared Function CallMethod(ByVal f As MainForm, ByVal name As String, ByVal ParamArray args As Object()) As Object
+        Try
+            Return DirectCast(Member(name), MethodInfo).Invoke(f, args)
+        Catch ex As TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Function
+
+    ''' <summary>The product code of a solution: C(LO) or P (CPI), line, E(conomic) or F (efficient);
+    ''' STANDARD codes carry the power factor after their four characters.</summary>
+    Private Shared Function Code(ByVal type As String, ByVal line As UShort, ByVal economic As Boolean) As String
+        If type = "STANDARD" Then Return "S" & line & " (0.95)"
+        Return If(type = "CLO", "C", "P") & line & If(economic, "E", "F")
+    End Function
+
+    ''' <summary>An optimizer answer for two lines: six solutions per line.</summary>
+    Private Shared Function OptimizerAnswer() As OptmizerSaveConfigRequest
+        Dim req As New OptmizerRequest With {
+            .ProjectName = "Via Roma", .Indirizzo = "Via Roma 12", .ProductCode = "",
+            .Lines = {"101-Street S", "102-Street M"}, .ProductLines = {"101-Street S", "102-Street M"},
+            .Flux = 6000, .TColor = 4000, .TAmb = 25, .HDay = 12, .YearMax = 10, .LMF = 0.8, .MF_Anni = 10,
+            .c02Constant = 0.5, .Enec = 230, .OpticID = "1", .OpticDesc = "Asymmetric road", .dbVersion = New Version(2, 3)}
+        Dim sols As New List(Of OptmizerSolution)
+        For Each line As UShort In LineIds
+            For Each economic As Boolean In {True, False}
+                For Each type As String In {"CLO", "CPI", "STANDARD"}
+                    Dim data As New CloOutData With {.ProductLineID = line, .OpticID = 1, .KC02 = 0.5,
+                        .ralroTixProductCode = Code(type, line, economic), .CloConsumption = 2000, .NoCloConsumption = 2500}
+                    data.YearData(1).YearHours = 4380
+                    sols.Add(New OptmizerSolution With {.TypeCalculation = type, .Economic = economic, .Efficient = Not economic,
+                        .ProductLineID = line, .myOutputData = {data}})
+                Next
+            Next
+        Next
+        Return New OptmizerSaveConfigRequest With {.OptmizerInput = req, .Solution = sols.ToArray(), .TipoSave = 1}
+    End Function
+
+    ''' <summary>Saves the answer with the program's SaveFile into a temporary archive and loads it
+    ''' back through LoadCloConfigFileDlg.</summary>
+    Private Shared Sub SaveAndLoad(ByVal f As MainForm, ByVal dir As String)
+        Dim answer As OptmizerSaveConfigRequest = OptimizerAnswer()
+        ' As entering the CLO menu does (PHASE_SHOW_CLO_MENU)
+        CallMethod(f, "InitData")
+        SetField(f, "CLO_SAVING_PATH", dir & Path.DirectorySeparatorChar)
+        SetField(f, "mode", UsbPenProfiler.ConfigType.CLO)
+        SetField(f, "InputParam", answer.OptmizerInput)
+        SetField(f, "Solution", answer.Solution)
+        SetField(f, "TipoSave", CStr(answer.TipoSave))
+        CallMethod(f, "SaveFile", "roundtrip", New ArrayList From {answer})
+        SetField(f, "InputParam", Nothing)
+        SetField(f, "Solution", Nothing)
+        CallMethod(f, "LoadCloConfigFileDlg", Path.Combine(dir, "roundtrip.xml"))
+    End Sub
+
+    Private Shared Function TempDir() As String
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "CloJobTests_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Return dir
+    End Function
+
+    <Fact>
+    Public Sub SavedCloFile_LoadsBackWithTheSixConfigurations()
+        Dim dir As String = TempDir()
+        Using f As New MainForm()
+            SaveAndLoad(f, dir)
+
+            Assert.True(File.Exists(Path.Combine(dir, "roundtrip.xml")))
+            Dim expected = {("cloConfig", "CLO", True), ("cloConfigEff", "CLO", False), ("cpiConfig", "CPI", True),
+                            ("cpiConfigEff", "CPI", False), ("cpiBasicConfig", "STANDARD", True), ("cpiBasicConfigEff", "STANDARD", False)}
+            For Each ex In expected
+                Dim c As CloConfiguration = GetField(f, ex.Item1)
+                Assert.Equal(ex.Item2 <> "CLO", c.CPI)
+                Assert.Equal(ex.Item3, c.Economic)
+                Assert.Equal("Via Roma", c.ProjectName)
+                Assert.Equal(CUShort(6000), c.Flux)
+                Assert.Equal(2, c.OutputData.Length)
+                For i As Integer = 0 To 1
+                    Assert.Equal(Code(ex.Item2, LineIds(i), ex.Item3), c.OutputData(i).ralroTixProductCode)
+                Next
+            Next
+            Assert.Equal("Via Roma", f.cloParamsTable.ProjectName)
+        End Using
+        Directory.Delete(dir, True)
+    End Sub
+
+    Private Shared Function Profile(ByVal durations As Short(), ByVal levels As Byte()) As ProfileFile
+        Dim p As New ProfileFile With {.IntervalNum = CByte(levels.Length)}
+        durations.CopyTo(p.MinuteDuration, 0)
+        levels.CopyTo(p.DimmingValue, 0)
+        Return p
+    End Function
+
+    Private Shared Function NightOf(ByVal yearHours As Integer) As CloOutData
+        Dim data As New CloOutData
+        data.YearData(1).YearHours = yearHours
+        Return data
+    End Function
+
+    <Fact>
+    Public Sub DimmingProfile_GivesTheTimeWeightedMeanLevel()
+        Using f As New MainForm()
+            SetField(f, "cloConfig", New CloConfiguration With {.Dimmeration = True})
+            ' 120 min at 100 %, 300 min at 50 %, the rest of a 600-minute night (3650 h a year) at 25 %
+            SetField(f, "Myprofiles", {Profile({120, 300}, {255, 128, 64})})
+
+            Assert.Equal(0.525, CDbl(CallMethod(f, "CalcCloDimmerationConsumption", NightOf(3650))), 6)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SunRelativeProfile_FollowsSunsetOfEachSampledDay()
+        Using f As New MainForm()
+            SetField(f, "cloConfig", New CloConfiguration With {.Dimmeration = True})
+            SetField(f, "MyMappoint", MappointFile.Rome())
+            ' Full power from sunset to midnight, then 50 % for the rest of a 720-minute night
+            SetField(f, "Myprofiles", {Profile({-1}, {255, 128})})
+
+            Dim c As Double = CallMethod(f, "CalcCloDimmerationConsumption", NightOf(4380))
+
+            Dim toMidnight As UShort() = f.GetMyDeltaFromSunset
+            Assert.Equal(122, toMidnight.Length)
+            Dim expected As Double = 0
+            For Each u As UShort In toMidnight
+                expected += (100.0 * u + 50.0 * (720 - u)) / 72000
+            Next
+            expected /= toMidnight.Length
+            Assert.Equal(expected, c, 6)
+            ' Rome: 252 to 438 minutes from sunset to midnight over the year
+            Assert.InRange(c, 0.5 + 252 / 1440.0, 0.5 + 438 / 1440.0)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CatalogueLinkOfEachEfficientRow_NamesItsOwnProduct()
+        ' Mono opens the address by running a program found on PATH under that name: a recorder
+        ' there notes which address was opened.
+        Dim dir As String = TempDir()
+        Dim opened As String = Path.Combine(dir, "opened.txt")
+        Dim site As String = Path.Combine(dir, "http:", "products.example", "en")
+        Directory.CreateDirectory(site)
+        For Each line As UShort In LineIds
+            For Each type As String In {"CLO", "CPI"}
+                Dim recorder As String = Path.Combine(site, Code(type, line, False))
+                File.WriteAllText(recorder, "#!/bin/sh" & vbLf & "basename ""$0"" >> '" & opened & "'" & vbLf)
+                Diagnostics.Process.Start("chmod", "+x """ & recorder & """").WaitForExit()
+            Next
+        Next
+        Dim oldPath As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", dir & Path.PathSeparator & oldPath)
+        LanguageStrings.CurrentLanguage = LanguageChoice.English
+        Try
+            Using f As New MainForm()
+                SaveAndLoad(f, dir)
+                CallMethod(f, "ShowCloResults")
+                Dim types As ArrayList = GetField(f, "cloResultTypeAlg")
+                Dim indexes As ArrayList = GetField(f, "cloResultIndex")
+                Dim checkedRows As Integer = 0
+                For row As Integer = 0 To types.Count - 1
+                    If types(row) = "CLO_EFF" Or types(row) = "CPI_EFF" Then
+                        If File.Exists(opened) Then File.Delete(opened)
+                        CallMethod(f, "ShowProductCodeCatalogue_Click", f.cloResultsTable.GetProductCodeLinkLabel(row), EventArgs.Empty)
+                        Dim until As DateTime = DateTime.Now.AddSeconds(10)
+                        Do While Not File.Exists(opened) And DateTime.Now < until
+                            Threading.Thread.Sleep(50)
+                        Loop
+                        Threading.Thread.Sleep(100)
+                        Assert.Equal({Code(CStr(types(row)).Substring(0, 3), LineIds(indexes(row)), False)}, File.ReadAllLines(opened))
+                        checkedRows += 1
+                    End If
+                Next
+                Assert.Equal(4, checkedRows)
+            End Using
+        Finally
+            Environment.SetEnvironmentVariable("PATH", oldPath)
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+End Class
