@@ -24,8 +24,6 @@ Namespace Global.CForms
         ''' </summary>
         Public Sub AddEmbeddedControl(ByVal c As Control, ByVal col As Integer, ByVal row As Integer, ByVal dock As DockStyle, ByVal align As ContentAlignment)
             _embedded.Add(New EmbeddedControl With {.Control = c, .Column = col, .Row = row, .Dock = dock, .Alignment = align})
-            Controls.Add(c)
-            c.BringToFront()
             PlaceEmbeddedControls()
         End Sub
 
@@ -62,7 +60,9 @@ Namespace Global.CForms
         End Function
 
         Private Sub PlaceEmbeddedControls()
-            If _embedded.Count = 0 OrElse View <> View.Details Then Return
+            ' While the list is hidden its controls read as hidden too, so setting them shown again
+            ' on every idle would never end; they are placed once the list is shown.
+            If _embedded.Count = 0 OrElse View <> View.Details OrElse Not Visible Then Return
             Dim top As ListViewItem = TopItem
             For Each ec As EmbeddedControl In _embedded
                 If ec.Row >= Items.Count OrElse ec.Column >= Columns.Count Then
@@ -92,6 +92,9 @@ Namespace Global.CForms
                         b.Location = AlignIn(cell, b.Size, ec.Alignment)
                 End Select
                 If ec.Control.Bounds <> b Then ec.Control.Bounds = b
+                ' Under Mono a control added while the list is hidden stays beneath the list's items,
+                ' so each control is added once the list is shown.
+                If ec.Control.Parent IsNot Me Then Controls.Add(ec.Control)
                 ' A row above the first one shown would lie over the header.
                 Dim shown As Boolean = top Is Nothing OrElse ec.Row >= top.Index
                 If ec.Control.Visible <> shown Then

@@ -204,4 +204,29 @@ Public Class CloJobTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ResultRowControls_JoinTheListOnceItsPageIsShown()
+        ' Added to the list while its page was hidden, the links and USB buttons lay beneath the
+        ' list's items under Mono; placed on every idle while hidden, the page stayed blank.
+        Using f As New Form(), tabs As New CForms.CTabControl()
+            Dim other As New TabPage(), results As New TabPage()
+            tabs.Controls.Add(other)
+            tabs.Controls.Add(results)
+            tabs.HideTabPages = True
+            Dim table As New CloResultsTable With {.Dock = DockStyle.Fill}
+            results.Controls.Add(table)
+            f.Controls.Add(tabs)
+            f.Show()
+            table.Add({"Street S", "C101E", "CLO", "-", "lm/price", "56", "2713", "19.57%", "350", ""})
+            Application.RaiseIdle(EventArgs.Empty)
+            Assert.Null(table.GetProductCodeLinkLabel(0).Parent)
+
+            tabs.SelectTab(results)
+            Application.RaiseIdle(EventArgs.Empty)
+            Assert.Same(table.ListView1, table.GetProductCodeLinkLabel(0).Parent)
+            Assert.Same(table.ListView1, table.GetUsbButtonControl(0).Parent)
+            Assert.True(table.GetUsbButtonControl(0).Visible)
+        End Using
+    End Sub
+
 End Class

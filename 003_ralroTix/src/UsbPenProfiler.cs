@@ -413,7 +413,8 @@ namespace ralroTix
                     if (present)
                         readProfiles[i] = p;
                 }
-                bool mappointPresent = ReadPresent(r);
+                // The pen always holds the location bytes, so a read always returns a location.
+                ReadPresent(r);
                 MappointFile m = new MappointFile();
                 m.LatitudeDegree = r.ReadInt16();
                 m.LatitudeMinutes = r.ReadByte();
@@ -439,7 +440,7 @@ namespace ralroTix
 
                 configName = readName;
                 profiles = readProfiles;
-                mappoint = mappointPresent ? m : null;
+                mappoint = m;
                 diff = readDiff;
                 deltas = readDeltas;
                 loadedConfigType = type;

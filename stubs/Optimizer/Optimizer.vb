@@ -172,7 +172,12 @@ Module Optimizer
             info.Address = req.Indirizzo
             info.Note = Opt1(opt, "--note", "")
             items.Add(req.myProfileFile)
-            items.Add(req.MyMappoint)
+            ' The place item as the program saves it after the dimming editor's Ok: longitude and
+            ' offset inverted (InvertiCoordinateMAC), the form MappointFile.Rome() stores.
+            Dim stored As MappointFile = ParsePlace(Need(opt, "--lat"), Need(opt, "--lon"), Need(opt, "--utc"))
+            stored.LongitudeDegree = -stored.LongitudeDegree
+            stored.OffsetToUTC = -stored.OffsetToUTC
+            items.Add(stored)
             items.Add(info)
         End If
 
