@@ -90,9 +90,9 @@ Partial Class DimPanel
         Me.Ldimmer.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Ldimmer.Font = New System.Drawing.Font("Microsoft Sans Serif", 20.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Ldimmer.Location = New System.Drawing.Point(4, 17)
+        Me.Ldimmer.Location = New System.Drawing.Point(4, 15)
         Me.Ldimmer.Name = "Ldimmer"
-        Me.Ldimmer.Size = New System.Drawing.Size(94, 29)
+        Me.Ldimmer.Size = New System.Drawing.Size(94, 33)
         Me.Ldimmer.TabIndex = 2
         Me.Ldimmer.Text = "100%"
         Me.Ldimmer.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
