@@ -274,8 +274,6 @@ Partial Public Class MainForm
         Dim dataPath As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), Application.ProductName)
         STD_SAVING_PATH = IO.Path.Combine(dataPath, "Standard") & IO.Path.DirectorySeparatorChar
         CLO_SAVING_PATH = IO.Path.Combine(dataPath, "CLO") & IO.Path.DirectorySeparatorChar
-        IO.Directory.CreateDirectory(STD_SAVING_PATH)
-        IO.Directory.CreateDirectory(CLO_SAVING_PATH)
         COORDINATES_PATH = IO.Path.Combine(APP_PATH, "Coordinates")
         CONF_EXT = ".xml"
         key = System.Text.Encoding.ASCII.GetBytes("PenProf1")

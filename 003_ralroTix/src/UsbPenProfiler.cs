@@ -310,7 +310,7 @@ namespace ralroTix
         }
 
         /// <summary>
-        /// Image layout: 4 x (present byte, ProfileFile), present byte + MappointFile, the name in
+        /// Image layout: 4 x (present byte, ProfileFile), the MappointFile, the name in
         /// 12 Latin-1 bytes, present byte + 122 UInt16 Diff, present byte + 122 UInt16 Deltas, the
         /// type byte, and for the CLO types the CLO block (see WriteClo).
         /// </summary>
@@ -332,7 +332,6 @@ namespace ralroTix
                     for (int j = 0; j < ProfileFile.MAX_INTERVALS; j++)
                         w.Write(p.DimmingValue[j]);
                 }
-                w.Write(mappoint != null);
                 MappointFile m = mappoint ?? new MappointFile();
                 w.Write(m.LatitudeDegree);
                 w.Write(m.LatitudeMinutes);
@@ -414,7 +413,6 @@ namespace ralroTix
                         readProfiles[i] = p;
                 }
                 // The pen always holds the location bytes, so a read always returns a location.
-                ReadPresent(r);
                 MappointFile m = new MappointFile();
                 m.LatitudeDegree = r.ReadInt16();
                 m.LatitudeMinutes = r.ReadByte();
