@@ -382,10 +382,13 @@ Partial Public Class MainForm
             cpiConfigEff.OutputData = EfficientOutPutDataCpi
             cpiBasicConfig.OutputData = EconomicOutPutDataCpiBasic
             cpiBasicConfigEff.OutputData = EfficientOutPutDataCpiBasic
-            ' ComposeSunFiles runs only after both the profile and the map point are set.
+            ' ComposeSunFiles runs only after both the profile and the map point are set. They are
+            ' read from the items that follow the request, in the order the save writes them; the
+            ' place is stored with its signs inverted.
             If cloSaveData.OptmizerInput.Dimmeration Then
-                Myprofiles(0) = cloSaveData.OptmizerInput.myProfileFile
-                MyMappoint = cloSaveData.OptmizerInput.MyMappoint
+                Myprofiles(0) = dummy(1)
+                MyMappoint = dummy(2)
+                InvertiCoordinateMAC(True)
                 ComposeSunFiles()
                 mode = UsbPenProfiler.ConfigType.PROFILED_CLO
                 setFirstTab = True

@@ -484,6 +484,8 @@ Partial Public Class MainForm
                 currWindow = WindowEnum.StandardProfileWindow
                 SendMessage(Me.Handle.ToInt32, WM_SETREDRAW, -1, 0)
                 Me.Refresh()
+                ' Filled and shown: from here on the user's edits count as modifications.
+                modificationEnabled = True
             Case EnumPhase.PHASE_SHOW_CLO_DIMMERATION
                 SendMessage(Me.Handle.ToInt32, WM_SETREDRAW, 0, 0)
                 Label1.Text = StrCloDimmerationHeader(CurrentLanguage)

@@ -129,7 +129,7 @@ Partial Public Class MainForm
         ComposeProfiles()
 
         ' The location is rebuilt from the spin boxes on every call, so earlier changes to
-        ' MyMappoint are discarded.
+        ' MyMappoint are discarded, and every call flips its signs again.
         MyMappoint = New MappointFile
         MyMappoint.LatitudeDegree = Tlat_degree.Value
         MyMappoint.LatitudeMinutes = Tlat_minutes.Value
@@ -140,7 +140,7 @@ Partial Public Class MainForm
 
 
         'Inversione coordinate MAC per mappatura corretta in modifica
-        InvertiCoordinateMAC(False)
+        InvertiCoordinateMAC(True)
 
         ComposeSunFiles()
 

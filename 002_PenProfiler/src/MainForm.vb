@@ -309,7 +309,8 @@ Partial Public Class MainForm
         AddHandler penDrive.WriteDone, AddressOf Handler_UsbPenProfilerWriteDone
         AddHandler penDrive.EraseDone, AddressOf Handler_UsbPenProfilerEraseDone
         AddHandler penDrive.Error, AddressOf Handler_UsbPenProfilerError
-        updateManager = New QuanorexUpdateManager(Me, CheckEvvanixReg())
+        Evvanix = CheckEvvanixReg()
+        updateManager = New QuanorexUpdateManager(Me, Evvanix)
 
         For Each b As Glass.GlassButton In {cmdIta, cmdFra, cmdEng, cmdGer, cmdSpa}
             AddHandler b.Click, AddressOf cmdLanguage_Click

@@ -13,6 +13,7 @@ Partial Public Class QuanorexUpdateManager
         ' The box's handle is made on the owner's thread, so that the thread safe helpers marshal there
         _owner.Invoke(New MethodInvoker(Sub() _quanorexMsgBox.Handle.ToInt32()))
         UpdateMsgBoxMode(_quanorexMsgBox, QuanorexDialogMode.SimpleDialogWithoutQuitButton)
+        _quanorexMsgBox.Header = LanguageStrings.StrUpdatingSoftware(LanguageStrings.CurrentLanguage)
         _quanorexMsgBox.Msg = LanguageStrings.StrWaitingServerConnection(LanguageStrings.CurrentLanguage)
         showDialogThread.RunWorkerAsync()
         Do Until _quanorexMsgBox.Visible

@@ -1,6 +1,7 @@
 Imports System.Collections
 Imports System.Collections.Generic
 Imports System.IO
+Imports System.Linq
 Imports System.Reflection
 Imports PenProfiler
 Imports ralroTix
@@ -10,6 +11,7 @@ Imports ralroTix
 ''' LoadCloConfigFileDlg, the results' consumption factor for a dimming profile, and the catalogue
 ''' link of the efficient rows.
 ''' </summary>
+<Collection("Program")>
 Public Class CloJobTests
 
     Private Shared ReadOnly LineIds As UShort() = {101, 102}
@@ -123,6 +125,87 @@ Public Class CloJobTests
         data.YearData(1).YearHours = yearHours
         Return data
     End Function
+
+    Private Shared Sub Pump(ByVal done As Func(Of Boolean))
+        Dim until As DateTime = DateTime.Now.AddSeconds(10)
+        Do While Not done() And DateTime.Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
+
+    Private Shared Function Phase(ByVal name As String) As Object
+        Return [Enum].Parse(GetType(MainForm).GetNestedType("EnumPhase", BindingFlags.NonPublic), name)
+    End Function
+
+    ''' <summary>The efficient CLO row of the first line goes to the pen with that line and its own
+    ''' currents, and the pen read back shows that line.</summary>
+    <Fact>
+    Public Sub CloRowOfTheFirstLine_IsWrittenWithThatLine_AndReadsBackAsIt()
+        Dim pen As String = TempDir()
+        File.WriteAllLines(Path.Combine(pen, "usbpen.id"), {"name=TEST-PEN", "clo=yes", "midnight=yes"})
+        Global.PenProfiler.My.MySettings.Default("PenFolder") = pen
+        Using f As New MainForm()
+            f.Show()
+            Pump(Function() f.LprogId.Text = "TEST-PEN")
+            SaveAndLoad(f, TempDir())
+            Dim chosen As CloOutData = DirectCast(GetField(f, "cloConfigEff"), CloConfiguration).OutputData(0)
+            chosen.YearData(3).Current = 777
+            SetField(f, "selectedCloResultIndex", 0)
+            CallMethod(f, "PhaseGo", Phase("PHASE_WRITE_CLO_EFF"))
+            Pump(Function() f.Lstatus.Text = LanguageStrings.StrCloMenuStatus(LanguageStrings.CurrentLanguage))
+
+            SetField(f, "dbVersion", New Version(2, 3))
+            CallMethod(f, "PhaseGo", Phase("PHASE_READ_FILE"))
+            Pump(Function() f.TabControl1.SelectedTab Is f.cloInputParamsTabPage)
+            Dim read As CloConfiguration = GetField(f, "cloConfigEff")
+            Assert.Equal(LineIds(0), read.ProductLineID)
+            Assert.Equal(CUShort(777), read.OutputData(0).YearData(3).Current)
+            Assert.Equal(LineIds(0), DirectCast(GetField(f, "cloConfig"), CloConfiguration).ProductLineID)
+        End Using
+    End Sub
+
+    ''' <summary>A dimmed configuration edited in the dimming editor (a level and the place) and saved
+    ''' from the results opens from the archive with the edited profile and place, not the
+    ''' optimizer's.</summary>
+    <Fact>
+    Public Sub EditedDimmedCloConfiguration_OpensFromTheArchiveAsSaved()
+        Dim dir As String = TempDir()
+        Using f As New MainForm(), answers As New DialogAnswers("corso50")
+            f.Show()
+            Dim answer As OptmizerSaveConfigRequest = OptimizerAnswer()
+            answer.OptmizerInput.Dimmeration = True
+            answer.OptmizerInput.myProfileFile = Profile({120, 300}, {255, 153, 64})
+            answer.OptmizerInput.MyMappoint = MappointFile.Rome()
+            answer.OptmizerInput.MyMappoint.LongitudeDegree = 12
+            answer.OptmizerInput.MyMappoint.OffsetToUTC = 1
+            ' The import file as the optimizer writes it: request, profile, place with its signs inverted, additional info
+            CallMethod(f, "InitData")
+            SetField(f, "CLO_SAVING_PATH", dir & Path.DirectorySeparatorChar)
+            SetField(f, "mode", UsbPenProfiler.ConfigType.CLO)
+            CallMethod(f, "SaveFile", "import", New ArrayList From {answer, answer.OptmizerInput.myProfileFile, MappointFile.Rome(), New AdditionalInfo})
+            CallMethod(f, "LoadCloConfigFileDlg", Path.Combine(dir, "import.xml"))
+
+            CallMethod(f, "PhaseGo", Phase("PHASE_SHOW_CLO_DIMMERATION"))
+            Pump(Function() f.TabControl1.SelectedTab Is f.dimProfilesTabPage)
+            Dim second As DimPanel = DirectCast(f.Flow1.Controls(1), DimPanel)
+            GetType(DimPanel).GetMethod("Ldown_MouseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(second, {second, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+            Dim level As Byte = CByte(second.MyValue)
+            f.Tlat_degree.Value = 45 : f.Tlat_minutes.Value = 28 : f.Tlong_degree.Value = 9 : f.Tlong_minutes.Value = 11
+            CallMethod(f, "CmdArchivio_Click", f.cmdArchivio, EventArgs.Empty)
+            Pump(Function() f.TabControl1.SelectedTab Is f.cloResultsTabPage)
+            CallMethod(f, "SaveProfileOnArchive")
+            Pump(Function() File.Exists(Path.Combine(dir, "corso50.xml")))
+
+            CallMethod(f, "LoadCloConfigFileDlg", Path.Combine(dir, "corso50.xml"))
+            CallMethod(f, "PhaseGo", Phase("PHASE_SHOW_CLO_DIMMERATION"))
+            Pump(Function() f.TabControl1.SelectedTab Is f.dimProfilesTabPage And f.Flow1.Controls.Count = 3)
+            Assert.Equal(New Byte() {255, level, 64}, DirectCast(GetField(f, "Myprofiles"), ProfileFile())(0).DimmingValue.Take(3).ToArray())
+            Assert.Equal(level, DirectCast(f.Flow1.Controls(1), DimPanel).MyValue)
+            Assert.Equal({45, 28, 9, 11, 1}, {CInt(f.Tlat_degree.Value), CInt(f.Tlat_minutes.Value), CInt(f.Tlong_degree.Value), CInt(f.Tlong_minutes.Value), CInt(f.Toffset.Value)})
+        End Using
+        Directory.Delete(dir, True)
+    End Sub
 
     <Fact>
     Public Sub DimmingProfile_GivesTheTimeWeightedMeanLevel()

@@ -1,4 +1,5 @@
 Imports System.Collections
+Imports System.Collections.Generic
 Imports System.IO
 Imports System.Linq
 Imports System.Reflection
@@ -10,6 +11,7 @@ Imports ralroTix
 ''' from the trackbar and the midnight columns, tabs, coordinates, the archive, the pen's write,
 ''' read and plug; then the rules they rest on (key filters, FormSave's name, pen compatibility).
 ''' </summary>
+<Collection("Program")>
 Public Class StandardJobTests
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
@@ -258,6 +260,40 @@ Public Class StandardJobTests
             For i As Integer = 0 To 3
                 AssertSameProfile(written(i), Profiles(f)(i))
             Next
+        End Using
+    End Sub
+
+    ''' <summary>Update USB as the user clicks it: after an edit, with a new name, the profile is
+    ''' saved (with the additional-info dialog) before the pen is written; again with the same name and
+    ''' no edit, the pen is written directly. Both writes store the place with the same signs.</summary>
+    <Fact>
+    Public Sub UpdateUsb_AfterAnEditSavesUnderTheNewName_ThenWritesDirectly_WithTheSameSigns()
+        Dim pen As String = PenDir(True, True)
+        Dim dir As String = TempDir()
+        Dim cfg As String = Path.Combine(pen, "usbpen.cfg")
+        Using f As MainForm = StandardForm(pen), answers As New DialogAnswers("LONDON_B")
+            SetField(f, "STD_SAVING_PATH", dir & Path.DirectorySeparatorChar)
+            Dim first As DimPanel = DirectCast(f.Flow1.Controls(0), DimPanel)
+            CallMethod(first, "Ldown_MouseUp", first, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+            Dim signs As New List(Of Integer())
+
+            For Each expectedDialogs As String() In {New String() {"FormSave", "MessageBoxForm", "FormAddInfo"}, New String() {"FormSave"}}
+                If File.Exists(cfg) Then File.Delete(cfg)
+                answers.Answered.Clear()
+                CallMethod(f, "Handler_cmdUpdateClick", f.cmdUpdate, EventArgs.Empty)
+                Pump(Function() File.Exists(cfg) And f.Lstatus.Text = LanguageStrings.Status)
+                Assert.True(File.Exists(cfg), "pen not written")
+                Assert.Equal(expectedDialogs, answers.Answered.ToArray())
+                Dim m As MappointFile = DirectCast(GetField(f, "MyMappoint"), MappointFile)
+                signs.Add({m.LongitudeDegree, m.OffsetToUTC, f.GetMyDiff(0)})
+            Next
+
+            Assert.True(File.Exists(Path.Combine(dir, "LONDON_B.xml")), String.Join(",", Directory.GetFiles(dir)))
+            Assert.Equal("LONDON_B", f.LconfigName.Text)
+            ' Rome, stored as the sun tables expect it
+            Assert.Equal(-12, signs(0)(0))
+            Assert.Equal(-1, signs(0)(1))
+            Assert.Equal(signs(0), signs(1))
         End Using
     End Sub
 

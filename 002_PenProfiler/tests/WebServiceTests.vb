@@ -73,11 +73,16 @@ Public Class WebServiceTests
         Const SETTING As String = "PenProfiler_com_ralrotix_wsapvchk_ralroTixCheckVersionApplication"
         Dim settings As Global.PenProfiler.My.MySettings = Global.PenProfiler.My.MySettings.Default
         Dim url As Object = settings(SETTING)
+        Dim language As Integer = LanguageStrings.CurrentLanguage
         settings(SETTING) = "http://127.0.0.1:" & FreePort() & "/wsapvchk.asmx"
         Try
             Using owner As New Form
                 owner.Show()
+                LanguageStrings.CurrentLanguage = LanguageChoice.French
                 Dim mgr As New QuanorexUpdateManager(owner, False)
+                Dim box As QuanorexMessageBox = mgr.MsgBox
+                Dim header As String = Nothing
+                AddHandler box.Shown, Sub(s, e) header = box.Header
                 Dim raised As Boolean = False
                 AddHandler mgr.UpdateDone, Sub(s, e) raised = True
 
@@ -89,11 +94,14 @@ Public Class WebServiceTests
                 Loop
 
                 Assert.True(raised)
+                ' The box of the server check is headed "Software update"
+                Assert.Equal("Mise à jour du logiciel", header)
                 Assert.True(mgr.Done)
                 Assert.False(mgr.Connected)
             End Using
         Finally
             settings(SETTING) = url
+            LanguageStrings.CurrentLanguage = language
         End Try
     End Sub
 

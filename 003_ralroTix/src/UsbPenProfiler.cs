@@ -349,15 +349,17 @@ namespace ralroTix
         }
 
         /// <summary>
-        /// CLO block: ProductLineID, OpticID, ProductCode and EvvanixProductCode (length-prefixed),
-        /// a flags byte (Dimmeration 1, Enec 2, Evvanix 4, CPI 8, Economic 16), TColor, Flux, TAmb,
-        /// HDay, YearMax, the LLMF, LMF and LSF bytes, LedLifeTime, ProjectName in 15 Latin-1
-        /// bytes, then the count and yearly Current of the chosen output.
+        /// CLO block: the chosen output's ProductLineID and OpticID, ProductCode and
+        /// EvvanixProductCode (length-prefixed), a flags byte (Dimmeration 1, Enec 2, Evvanix 4,
+        /// CPI 8, Economic 16), TColor, Flux, TAmb, HDay, YearMax, the LLMF, LMF and LSF bytes,
+        /// LedLifeTime, ProjectName in 15 Latin-1 bytes, then the count and yearly Current of the
+        /// chosen output.
         /// </summary>
         private static void WriteClo(BinaryWriter w, CloConfiguration clo, int selectedIndex)
         {
-            w.Write(clo.ProductLineID);
-            w.Write(clo.OpticID);
+            CloOutData chosen = clo.OutputData[selectedIndex];
+            w.Write(chosen.ProductLineID);
+            w.Write(chosen.OpticID);
             w.Write(clo.ProductCode ?? "");
             w.Write(clo.EvvanixProductCode ?? "");
             w.Write((byte)((clo.Dimmeration ? 1 : 0) | (clo.Enec ? 2 : 0) | (clo.Evvanix ? 4 : 0)
@@ -372,7 +374,7 @@ namespace ralroTix
             w.Write(clo.ByteLSF);
             w.Write(clo.LedLifeTime);
             WriteFixed(w, clo.ProjectName, CloConfiguration.PROJECT_NAME_MAX_SIZE);
-            CloYearData[] years = clo.OutputData[selectedIndex].YearData;
+            CloYearData[] years = chosen.YearData;
             w.Write((byte)years.Length);
             foreach (CloYearData y in years)
                 w.Write(y.Current);

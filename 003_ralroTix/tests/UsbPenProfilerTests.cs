@@ -107,11 +107,12 @@ namespace ralroTix.Tests
         {
             PlugPen();
             CloConfiguration clo = new CloConfiguration(new Version(2, 3));
-            clo.ProductLineID = 513; clo.OpticID = 7; clo.ProductCode = "RX-100"; clo.EvvanixProductCode = "EV-9";
+            // The configuration keeps the last line loaded; the pen gets the chosen output's own
+            clo.ProductLineID = 102; clo.OpticID = 3; clo.ProductCode = "RX-100"; clo.EvvanixProductCode = "EV-9";
             clo.Dimmeration = false; clo.Enec = true; clo.Evvanix = true; clo.CPI = true; clo.Economic = false;
             clo.TColor = 4000; clo.Flux = 12000; clo.TAmb = -5; clo.HDay = 11; clo.YearMax = 20;
             clo.LMF = 0.85; clo.LedLifeTime = 60000; clo.ProjectName = "Piazza Grande";
-            CloOutData other = new CloOutData(), chosen = new CloOutData();
+            CloOutData other = new CloOutData { ProductLineID = 102, OpticID = 3 }, chosen = new CloOutData { ProductLineID = 513, OpticID = 7 };
             for (int i = 0; i < chosen.YearData.Length; i++)
                 chosen.YearData[i].Current = (ushort)(500 + i);
             clo.OutputData = new[] { other, chosen };
