@@ -322,6 +322,12 @@ Public Class QuanorexMessageBox
 
     Private ReadOnly quanorexRedColor As Color
 
+    Public Sub New()
+        Me.InitializeComponent()
+        ' The header strip's red, the same as the main window's.
+        quanorexRedColor = Color.FromArgb(230, 54, 44)
+    End Sub
+
     Private Sub Handler_ToolStripPanelPaint(ByVal sender As System.Object, _
                                             ByVal e As System.Windows.Forms.PaintEventArgs) _
                                             Handles toolStripPanel.Paint
