@@ -126,38 +126,24 @@ Public Class CloJobTests
         Return data
     End Function
 
-    Private Shared Sub Pump(ByVal done As Func(Of Boolean))
-        Dim until As DateTime = DateTime.Now.AddSeconds(10)
-        Do While Not done() And DateTime.Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-    End Sub
-
-    Private Shared Function Phase(ByVal name As String) As Object
-        Return [Enum].Parse(GetType(MainForm).GetNestedType("EnumPhase", BindingFlags.NonPublic), name)
-    End Function
-
     ''' <summary>The efficient CLO row of the first line goes to the pen with that line and its own
     ''' currents, and the pen read back shows that line.</summary>
     <Fact>
     Public Sub CloRowOfTheFirstLine_IsWrittenWithThatLine_AndReadsBackAsIt()
-        Dim pen As String = TempDir()
-        File.WriteAllLines(Path.Combine(pen, "usbpen.id"), {"name=TEST-PEN", "clo=yes", "midnight=yes"})
-        Global.PenProfiler.My.MySettings.Default("PenFolder") = pen
+        Global.PenProfiler.My.MySettings.Default("PenFolder") = StandardJobTests.PenDir(True, True)
         Using f As New MainForm()
             f.Show()
-            Pump(Function() f.LprogId.Text = "TEST-PEN")
+            StandardJobTests.Pump(Function() f.LprogId.Text = "TEST-PEN")
             SaveAndLoad(f, TempDir())
             Dim chosen As CloOutData = DirectCast(GetField(f, "cloConfigEff"), CloConfiguration).OutputData(0)
             chosen.YearData(3).Current = 777
             SetField(f, "selectedCloResultIndex", 0)
-            CallMethod(f, "PhaseGo", Phase("PHASE_WRITE_CLO_EFF"))
-            Pump(Function() f.Lstatus.Text = LanguageStrings.StrCloMenuStatus(LanguageStrings.CurrentLanguage))
+            CallMethod(f, "PhaseGo", StandardJobTests.Phase("PHASE_WRITE_CLO_EFF"))
+            StandardJobTests.Pump(Function() f.Lstatus.Text = LanguageStrings.StrCloMenuStatus(LanguageStrings.CurrentLanguage))
 
             SetField(f, "dbVersion", New Version(2, 3))
-            CallMethod(f, "PhaseGo", Phase("PHASE_READ_FILE"))
-            Pump(Function() f.TabControl1.SelectedTab Is f.cloInputParamsTabPage)
+            CallMethod(f, "PhaseGo", StandardJobTests.Phase("PHASE_READ_FILE"))
+            StandardJobTests.Pump(Function() f.TabControl1.SelectedTab Is f.cloInputParamsTabPage)
             Dim read As CloConfiguration = GetField(f, "cloConfigEff")
             Assert.Equal(LineIds(0), read.ProductLineID)
             Assert.Equal(CUShort(777), read.OutputData(0).YearData(3).Current)
@@ -186,20 +172,20 @@ Public Class CloJobTests
             CallMethod(f, "SaveFile", "import", New ArrayList From {answer, answer.OptmizerInput.myProfileFile, MappointFile.Rome(), New AdditionalInfo})
             CallMethod(f, "LoadCloConfigFileDlg", Path.Combine(dir, "import.xml"))
 
-            CallMethod(f, "PhaseGo", Phase("PHASE_SHOW_CLO_DIMMERATION"))
-            Pump(Function() f.TabControl1.SelectedTab Is f.dimProfilesTabPage)
+            CallMethod(f, "PhaseGo", StandardJobTests.Phase("PHASE_SHOW_CLO_DIMMERATION"))
+            StandardJobTests.Pump(Function() f.TabControl1.SelectedTab Is f.dimProfilesTabPage)
             Dim second As DimPanel = DirectCast(f.Flow1.Controls(1), DimPanel)
             GetType(DimPanel).GetMethod("Ldown_MouseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(second, {second, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
             Dim level As Byte = CByte(second.MyValue)
             f.Tlat_degree.Value = 45 : f.Tlat_minutes.Value = 28 : f.Tlong_degree.Value = 9 : f.Tlong_minutes.Value = 11
             CallMethod(f, "CmdArchivio_Click", f.cmdArchivio, EventArgs.Empty)
-            Pump(Function() f.TabControl1.SelectedTab Is f.cloResultsTabPage)
+            StandardJobTests.Pump(Function() f.TabControl1.SelectedTab Is f.cloResultsTabPage)
             CallMethod(f, "SaveProfileOnArchive")
-            Pump(Function() File.Exists(Path.Combine(dir, "corso50.xml")))
+            StandardJobTests.Pump(Function() File.Exists(Path.Combine(dir, "corso50.xml")))
 
             CallMethod(f, "LoadCloConfigFileDlg", Path.Combine(dir, "corso50.xml"))
-            CallMethod(f, "PhaseGo", Phase("PHASE_SHOW_CLO_DIMMERATION"))
-            Pump(Function() f.TabControl1.SelectedTab Is f.dimProfilesTabPage And f.Flow1.Controls.Count = 3)
+            CallMethod(f, "PhaseGo", StandardJobTests.Phase("PHASE_SHOW_CLO_DIMMERATION"))
+            StandardJobTests.Pump(Function() f.TabControl1.SelectedTab Is f.dimProfilesTabPage And f.Flow1.Controls.Count = 3)
             Assert.Equal(New Byte() {255, level, 64}, DirectCast(GetField(f, "Myprofiles"), ProfileFile())(0).DimmingValue.Take(3).ToArray())
             Assert.Equal(level, DirectCast(f.Flow1.Controls(1), DimPanel).MyValue)
             Assert.Equal({45, 28, 9, 11, 1}, {CInt(f.Tlat_degree.Value), CInt(f.Tlat_minutes.Value), CInt(f.Tlong_degree.Value), CInt(f.Tlong_minutes.Value), CInt(f.Toffset.Value)})

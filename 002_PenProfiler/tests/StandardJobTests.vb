@@ -34,11 +34,11 @@ Public Class StandardJobTests
         End Try
     End Function
 
-    Private Shared Function Phase(ByVal name As String) As Object
+    Friend Shared Function Phase(ByVal name As String) As Object
         Return [Enum].Parse(GetType(MainForm).GetNestedType("EnumPhase", BindingFlags.NonPublic), name)
     End Function
 
-    Private Shared Sub Pump(ByVal done As Func(Of Boolean))
+    Friend Shared Sub Pump(ByVal done As Func(Of Boolean))
         Dim until As DateTime = DateTime.Now.AddSeconds(10)
         Do While Not done() And DateTime.Now < until
             Application.DoEvents()
@@ -54,7 +54,7 @@ Public Class StandardJobTests
     End Function
 
     ''' <summary>A stand-in pen folder with the given capabilities.</summary>
-    Private Shared Function PenDir(ByVal clo As Boolean, ByVal midnight As Boolean) As String
+    Friend Shared Function PenDir(ByVal clo As Boolean, ByVal midnight As Boolean) As String
         Dim dir As String = TempDir()
         File.WriteAllLines(Path.Combine(dir, "usbpen.id"), {"name=TEST-PEN", "clo=" & If(clo, "yes", "no"), "midnight=" & If(midnight, "yes", "no")})
         Return dir
