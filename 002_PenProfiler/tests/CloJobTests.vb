@@ -2,8 +2,8 @@ Imports System.Collections
 Imports System.Collections.Generic
 Imports System.IO
 Imports System.Linq
-Imports System.Reflection
 Imports PenProfiler
+Imports PenProfiler.Tests.StandardJobTests
 Imports ralroTix
 
 ''' <summary>
@@ -15,26 +15,6 @@ Imports ralroTix
 Public Class CloJobTests
 
     Private Shared ReadOnly LineIds As UShort() = {101, 102}
-
-    Private Shared Function Member(ByVal name As String) As MemberInfo
-        Return GetType(MainForm).GetMember(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)(0)
-    End Function
-
-    Private Shared Sub SetField(ByVal f As MainForm, ByVal name As String, ByVal value As Object)
-        DirectCast(Member(name), FieldInfo).SetValue(f, value)
-    End Sub
-
-    Private Shared Function GetField(ByVal f As MainForm, ByVal name As String) As Object
-        Return DirectCast(Member(name), FieldInfo).GetValue(f)
-    End Function
-
-    Private Shared Function CallMethod(ByVal f As MainForm, ByVal name As String, ByVal ParamArray args As Object()) As Object
-        Try
-            Return DirectCast(Member(name), MethodInfo).Invoke(f, args)
-        Catch ex As TargetInvocationException
-            Throw ex.InnerException
-        End Try
-    End Function
 
     ''' <summary>The product code of a solution: C(LO) or P (CPI), line, E(conomic) or F (efficient);
     ''' STANDARD codes carry the power factor after their four characters.</summary>
@@ -130,20 +110,20 @@ Public Class CloJobTests
     ''' currents, and the pen read back shows that line.</summary>
     <Fact>
     Public Sub CloRowOfTheFirstLine_IsWrittenWithThatLine_AndReadsBackAsIt()
-        Global.PenProfiler.My.MySettings.Default("PenFolder") = StandardJobTests.PenDir(True, True)
+        Global.PenProfiler.My.MySettings.Default("PenFolder") = PenDir(True, True)
         Using f As New MainForm()
             f.Show()
-            StandardJobTests.Pump(Function() f.LprogId.Text = "TEST-PEN")
+            Pump(Function() f.LprogId.Text = "TEST-PEN")
             SaveAndLoad(f, TempDir())
             Dim chosen As CloOutData = DirectCast(GetField(f, "cloConfigEff"), CloConfiguration).OutputData(0)
             chosen.YearData(3).Current = 777
             SetField(f, "selectedCloResultIndex", 0)
-            CallMethod(f, "PhaseGo", StandardJobTests.Phase("PHASE_WRITE_CLO_EFF"))
-            StandardJobTests.Pump(Function() f.Lstatus.Text = LanguageStrings.StrCloMenuStatus(LanguageStrings.CurrentLanguage))
+            CallMethod(f, "PhaseGo", Phase("PHASE_WRITE_CLO_EFF"))
+            Pump(Function() f.Lstatus.Text = LanguageStrings.StrCloMenuStatus(LanguageStrings.CurrentLanguage))
 
             SetField(f, "dbVersion", New Version(2, 3))
-            CallMethod(f, "PhaseGo", StandardJobTests.Phase("PHASE_READ_FILE"))
-            StandardJobTests.Pump(Function() f.TabControl1.SelectedTab Is f.cloInputParamsTabPage)
+            CallMethod(f, "PhaseGo", Phase("PHASE_READ_FILE"))
+            Pump(Function() f.TabControl1.SelectedTab Is f.cloInputParamsTabPage)
             Dim read As CloConfiguration = GetField(f, "cloConfigEff")
             Assert.Equal(LineIds(0), read.ProductLineID)
             Assert.Equal(CUShort(777), read.OutputData(0).YearData(3).Current)
@@ -172,20 +152,20 @@ Public Class CloJobTests
             CallMethod(f, "SaveFile", "import", New ArrayList From {answer, answer.OptmizerInput.myProfileFile, MappointFile.Rome(), New AdditionalInfo})
             CallMethod(f, "LoadCloConfigFileDlg", Path.Combine(dir, "import.xml"))
 
-            CallMethod(f, "PhaseGo", StandardJobTests.Phase("PHASE_SHOW_CLO_DIMMERATION"))
-            StandardJobTests.Pump(Function() f.TabControl1.SelectedTab Is f.dimProfilesTabPage)
+            CallMethod(f, "PhaseGo", Phase("PHASE_SHOW_CLO_DIMMERATION"))
+            Pump(Function() f.TabControl1.SelectedTab Is f.dimProfilesTabPage)
             Dim second As DimPanel = DirectCast(f.Flow1.Controls(1), DimPanel)
-            GetType(DimPanel).GetMethod("Ldown_MouseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(second, {second, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+            CallMethod(second, "Ldown_MouseUp", second, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
             Dim level As Byte = CByte(second.MyValue)
             f.Tlat_degree.Value = 45 : f.Tlat_minutes.Value = 28 : f.Tlong_degree.Value = 9 : f.Tlong_minutes.Value = 11
             CallMethod(f, "CmdArchivio_Click", f.cmdArchivio, EventArgs.Empty)
-            StandardJobTests.Pump(Function() f.TabControl1.SelectedTab Is f.cloResultsTabPage)
+            Pump(Function() f.TabControl1.SelectedTab Is f.cloResultsTabPage)
             CallMethod(f, "SaveProfileOnArchive")
-            StandardJobTests.Pump(Function() File.Exists(Path.Combine(dir, "corso50.xml")))
+            Pump(Function() File.Exists(Path.Combine(dir, "corso50.xml")))
 
             CallMethod(f, "LoadCloConfigFileDlg", Path.Combine(dir, "corso50.xml"))
-            CallMethod(f, "PhaseGo", StandardJobTests.Phase("PHASE_SHOW_CLO_DIMMERATION"))
-            StandardJobTests.Pump(Function() f.TabControl1.SelectedTab Is f.dimProfilesTabPage And f.Flow1.Controls.Count = 3)
+            CallMethod(f, "PhaseGo", Phase("PHASE_SHOW_CLO_DIMMERATION"))
+            Pump(Function() f.TabControl1.SelectedTab Is f.dimProfilesTabPage And f.Flow1.Controls.Count = 3)
             Assert.Equal(New Byte() {255, level, 64}, DirectCast(GetField(f, "Myprofiles"), ProfileFile())(0).DimmingValue.Take(3).ToArray())
             Assert.Equal(level, DirectCast(f.Flow1.Controls(1), DimPanel).MyValue)
             Assert.Equal({45, 28, 9, 11, 1}, {CInt(f.Tlat_degree.Value), CInt(f.Tlat_minutes.Value), CInt(f.Tlong_degree.Value), CInt(f.Tlong_minutes.Value), CInt(f.Toffset.Value)})

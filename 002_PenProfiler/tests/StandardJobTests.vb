@@ -16,17 +16,17 @@ Public Class StandardJobTests
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
-    Private Shared Function GetField(ByVal o As Object, ByVal name As String) As Object
+    Friend Shared Function GetField(ByVal o As Object, ByVal name As String) As Object
         Dim fi As FieldInfo = o.GetType().GetField(name, Flags)
         If fi IsNot Nothing Then Return fi.GetValue(o)
         Return o.GetType().GetProperty(name, Flags).GetValue(o, Nothing)
     End Function
 
-    Private Shared Sub SetField(ByVal o As Object, ByVal name As String, ByVal value As Object)
+    Friend Shared Sub SetField(ByVal o As Object, ByVal name As String, ByVal value As Object)
         o.GetType().GetField(name, Flags).SetValue(o, value)
     End Sub
 
-    Private Shared Function CallMethod(ByVal o As Object, ByVal name As String, ByVal ParamArray args As Object()) As Object
+    Friend Shared Function CallMethod(ByVal o As Object, ByVal name As String, ByVal ParamArray args As Object()) As Object
         Try
             Return o.GetType().GetMethod(name, Flags).Invoke(o, args)
         Catch ex As TargetInvocationException
