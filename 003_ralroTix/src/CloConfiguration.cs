@@ -302,12 +302,13 @@ namespace ralroTix
 
         public override bool Equals(object obj)
         {
-                return this == (CloOutData)obj;
+                return this == (obj as CloOutData);
         }
 
         public override int GetHashCode()
         {
-            return base.GetHashCode();
+            // From a field that == compares, so equal instances hash alike.
+            return productLineID.GetHashCode();
         }
         #endregion
         #region Property
@@ -523,7 +524,7 @@ namespace ralroTix
 
         public override bool Equals(object obj)
         {
-                return this == (CloYearData)obj;
+                return obj is CloYearData && this == (CloYearData)obj;
         }
 
         public override int GetHashCode()
@@ -728,8 +729,9 @@ namespace ralroTix
         public Version DbVersion
         {
             // Clones on both get and set, so no caller can change the stored Version instance.
-            get { return (Version)dbVersion.Clone(); }
-            set { dbVersion = (Version)value.Clone(); }
+            // A configuration whose version was never set holds and returns null.
+            get { return (Version)dbVersion?.Clone(); }
+            set { dbVersion = (Version)value?.Clone(); }
         }
 
         public ushort ProductLineID
@@ -876,7 +878,7 @@ namespace ralroTix
             CloConfiguration conf = new CloConfiguration();
 
             // Only Major and Minor are carried into the copy; build and revision are dropped.
-            conf.DbVersion = new Version(dbVersion.Major, dbVersion.Minor);
+            conf.DbVersion = dbVersion == null ? null : new Version(dbVersion.Major, dbVersion.Minor);
             // The output data array and its elements are cloned, so the copy shares no CloOutData
             // with the source.
             conf.OutputData = (CloOutData[]) GenericUtils.ArrayDeepClone(data);
@@ -889,14 +891,16 @@ namespace ralroTix
             conf.TColor = tColor;
             conf.TAmb = tAmb;
             conf.YearMax = yearMax;
-            // The factors are copied through the double properties, so they round-trip via
-            // hundredths to the same byte values.
+            // LMF and LLMF are copied through the double properties, so they round-trip via
+            // hundredths to the same byte values; LSF, read-only as a double, goes by its byte.
             conf.LMF = LMF;
             conf.LLMF = LLMF;
+            conf.ByteLSF = ByteLSF;
             conf.Enec = enec;
             conf.CPI = cpi;
             conf.Evvanix = evvanix;
             conf.ProductCode = productCode;
+            conf.EvvanixProductCode = evvanixProductCode;
             conf.Economic = economic;
             conf.LedLifeTime = ledLifeTime;
             return conf;
@@ -920,10 +924,13 @@ namespace ralroTix
             conf.TAmb = tAmb;
             conf.YearMax = yearMax;
             conf.LMF = LMF;
+            conf.LLMF = LLMF;
+            conf.ByteLSF = ByteLSF;
             conf.Enec = enec;
             conf.Evvanix = evvanix;
             conf.CPI = cpi;
             conf.ProductCode = productCode;
+            conf.EvvanixProductCode = evvanixProductCode;
             conf.Economic = economic;
             conf.LedLifeTime = ledLifeTime;
             return conf;

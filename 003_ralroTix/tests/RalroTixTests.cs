@@ -101,6 +101,31 @@ namespace ralroTix.Tests
             Assert.Same(conf.OutputData, copy.OutputData);
             Assert.Equal(conf.Flux, copy.Flux);
         }
+
+        [Theory]
+        [InlineData(true)]
+        [InlineData(false)]
+        public void CloneWorksWithoutDbVersion(bool deep)
+        {
+            var conf = new CloConfiguration();
+            var copy = (CloConfiguration)(deep ? conf.DeepClone() : conf.ShallowClone());
+            Assert.Null(copy.DbVersion);
+        }
+
+        [Theory]
+        [InlineData(true)]
+        [InlineData(false)]
+        public void CloneKeepsEvvanixCodeAndMaintenanceFactors(bool deep)
+        {
+            var conf = Sample();
+            conf.EvvanixProductCode = "EV-9";
+            conf.LLMF = 0.95;
+            conf.ByteLSF = 97;
+            var copy = (CloConfiguration)(deep ? conf.DeepClone() : conf.ShallowClone());
+            Assert.Equal("EV-9", copy.EvvanixProductCode);
+            Assert.Equal(new byte[] { 95, 85, 97 }, new[] { copy.ByteLLMF, copy.ByteLMF, copy.ByteLSF });
+            Assert.Equal(conf.MF, copy.MF);
+        }
     }
 
     public class CloOutDataTests
