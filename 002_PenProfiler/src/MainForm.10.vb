@@ -533,6 +533,7 @@ Partial Public Class MainForm
                 ret = fd.Text
             End If
         End If
+        fd.Dispose()
 
         Return ret
 

@@ -226,8 +226,8 @@ Partial Public Class MainForm
     End Sub
     Private Sub CloMenuTabPage_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
         With CType(sender, Control)
-            Dim myWidth As Integer = cloMenuPCButton.Width + cloMenuNewButton.Width + cloMenuWebButton.Width + 80
-            Dim startX As Integer = (sender.Width - myWidth) / 3
+            Dim myWidth As Integer = cloMenuPCButton.Width + cloMenuNewButton.Width + cloMenuWebButton.Width + 160
+            Dim startX As Integer = (sender.Width - myWidth) / 2
 
             myWidth = 0
 
@@ -592,6 +592,9 @@ Partial Public Class MainForm
         MyBase.OnPaintBackground(e)
 
         If Me.Width = mySize.Width And Me.Height = mySize.Height Then
+            If Not offScreenBmp Is Nothing Then
+                offScreenBmp.Dispose()
+            End If
             offScreenBmp = New Bitmap(Me.Width, Me.Height, Imaging.PixelFormat.Format32bppPArgb)
 
             ' create new graphics from buffer

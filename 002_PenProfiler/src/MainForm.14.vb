@@ -74,7 +74,7 @@ Partial Public Class MainForm
             End Get
             Set(ByVal value As String)
                 If (value.Length > 12) Then
-                    value = value.Substring(0, 11)
+                    value = value.Substring(0, 12)
                 End If
                 _configNameToWrite = value
             End Set

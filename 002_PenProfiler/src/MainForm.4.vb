@@ -89,6 +89,7 @@ Partial Public Class MainForm
                             EnableCurrentWindow(True)
                             mustWriteOnPenDrive = False
                             modificationEnabled = False
+                            ResumeDrawing(Me)
                             Exit Sub
                         End If
                         Dim form As FormAddInfo = New FormAddInfo()
@@ -117,6 +118,7 @@ Partial Public Class MainForm
                                 InputParam.Indirizzo = form.Address
                             End If
                         End If
+                        form.Dispose()
                         ' dummy is exactly the list handed to SaveFile, in this order: optimizer
                         ' request (CLO modes), first profile, the other three profiles (standard
                         ' only), mappoint, additional info. Code that reads these files back has

@@ -152,7 +152,7 @@ Partial Public Class MainForm
                             ' to fit and d is set. Every later interval, the last included, then
                             ' adds f - e = 0 minutes.
                             If e > f Then
-                                x = Math.Abs(Myprofiles(0).MinuteDuration(q)) - (e - f)
+                                x = x - (e - f)
                                 e = f
                                 d = True
                             End If

@@ -229,7 +229,7 @@ Partial Public Class MainForm
                     ' With a STANDARD entry at index i, the saving is measured against it. Without
                     ' one, the saving is rebuilt from CloSaving.
                     If Not cpiBasicConfig.OutputData Is Nothing Then
-                        If Not cpiBasicConfig.OutputData(i) Is Nothing Then
+                        If cpiBasicConfig.OutputData.Length > i AndAlso Not cpiBasicConfig.OutputData(i) Is Nothing Then
                             cloCpiPerc = Math.Round(Math.Abs((cpiBasicConfig.OutputData(i).RealCloConsumption(1) - cloConfig.OutputData(i).RealCloConsumption(avgDim)) / cpiBasicConfig.OutputData(i).RealCloConsumption(1) * 100), 2)
                             cloCpiPercString = cloCpiPerc.ToString() + "%"
 
@@ -311,7 +311,7 @@ Partial Public Class MainForm
 
                     ' The fallback below reads cpiConfig's own CloSaving and KC02.
                     If Not cpiBasicConfig.OutputData Is Nothing Then
-                        If Not cpiBasicConfig.OutputData(i) Is Nothing Then
+                        If cpiBasicConfig.OutputData.Length > i AndAlso Not cpiBasicConfig.OutputData(i) Is Nothing Then
                             cloCpiPerc = Math.Round(Math.Abs((cpiBasicConfig.OutputData(i).RealCloConsumption(1) - cpiConfig.OutputData(i).RealCloConsumption(avgDim)) / cpiBasicConfig.OutputData(i).RealCloConsumption(1) * 100), 2)
                             cloCpiPercString = cloCpiPerc.ToString() + "%"
 
@@ -441,7 +441,7 @@ Partial Public Class MainForm
                     ' Same rules as the ECO saving: STANDARD_EFF at index i when present,
                     ' otherwise a rebuild from a positive CloSaving.
                     If Not cpiBasicConfigEff.OutputData Is Nothing Then
-                        If Not cpiBasicConfigEff.OutputData(i) Is Nothing Then
+                        If cpiBasicConfigEff.OutputData.Length > i AndAlso Not cpiBasicConfigEff.OutputData(i) Is Nothing Then
                             cloCpiLm = Math.Round(Math.Abs((cpiBasicConfigEff.OutputData(i).RealCloConsumption(1) - cloConfigEff.OutputData(i).RealCloConsumption(avgDim)) / cpiBasicConfigEff.OutputData(i).RealCloConsumption(1) * 100), 2)
                             cloCpiLmString = cloCpiLm.ToString() + "%"
 
@@ -513,7 +513,7 @@ Partial Public Class MainForm
                     End If
 
                     If Not cpiBasicConfigEff.OutputData Is Nothing Then
-                        If Not cpiBasicConfigEff.OutputData(i) Is Nothing Then
+                        If cpiBasicConfigEff.OutputData.Length > i AndAlso Not cpiBasicConfigEff.OutputData(i) Is Nothing Then
                             cloCpiLm = Math.Round(Math.Abs((cpiBasicConfigEff.OutputData(i).RealCloConsumption(1) - cpiConfigEff.OutputData(i).RealCloConsumption(avgDim)) / cpiBasicConfigEff.OutputData(i).RealCloConsumption(1) * 100), 2)
                             cloCpiLmString = cloCpiLm.ToString() + "%"
 

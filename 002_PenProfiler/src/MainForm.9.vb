@@ -588,9 +588,9 @@ Partial Public Class MainForm
                 End Select
             End If
             ArrangeQuanorexTabs()
-            ' The layout is chosen from midnightCheckBox1 for every index, as it stands after the
-            ' branch above, not from the profile data.
-            If midnightCheckBox1.Checked Then
+            ' The layout is chosen from this profile's midnight checkbox, as it stands after the
+            ' branch above.
+            If midnightCheckBoxes(index).Checked Then
                 secondProfile = True
             End If
             ' The count is masked here on both branches.

@@ -208,6 +208,31 @@ Public Class CloJobTests
     End Sub
 
     <Fact>
+    Public Sub SunRelativeProfile_FirstIntervalPastTheNight_IsCutToTheNight()
+        Using f As New MainForm()
+            SetField(f, "cloConfig", New CloConfiguration With {.Dimmeration = True})
+            SetField(f, "MyMappoint", MappointFile.Rome())
+            ' A 164-minute night (1000 h a year) ends before midnight every day: full power all of it
+            SetField(f, "Myprofiles", {Profile({-1}, {255, 128})})
+
+            Assert.Equal(1.0, CDbl(CallMethod(f, "CalcCloDimmerationConsumption", NightOf(1000))), 6)
+        End Using
+    End Sub
+
+    ''' <summary>The dimming editor lays out each profile by its own midnight flag, not the first one's.</summary>
+    <Fact>
+    Public Sub DimmingEditor_LaysOutEachProfileByItsOwnMidnightFlag()
+        Using f As New MainForm()
+            f.Show()
+            SetField(f, "Myprofiles", {Profile({-1}, {255, 128}), Profile({60, 120}, {200, 150, 100}), Profile({}, {255}), Profile({}, {255})})
+            f.LoadStreetwareProfileManagement(0)
+            f.LoadStreetwareProfileManagement(1)
+
+            Assert.Equal(3, f.Flow2.Controls.Count)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CatalogueLinkOfEachEfficientRow_NamesItsOwnProduct()
         ' Mono opens the address by running a program found on PATH under that name: a recorder
         ' there notes which address was opened.

@@ -332,6 +332,18 @@ Public Class StandardJobTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub BackgroundPaint_ReleasesTheBitmapOfThePaintBefore()
+        Using f As New MainForm(), g As Drawing.Graphics = f.CreateGraphics()
+            CallMethod(f, "OnPaintBackground", New PaintEventArgs(g, f.ClientRectangle))
+            Dim first As Drawing.Bitmap = GetField(f, "offScreenBmp")
+            CallMethod(f, "OnPaintBackground", New PaintEventArgs(g, f.ClientRectangle))
+
+            Assert.NotSame(first, GetField(f, "offScreenBmp"))
+            Assert.Throws(Of ArgumentException)(Function() first.Width)
+        End Using
+    End Sub
+
     ' --- Rules ---
 
     <Fact>
