@@ -476,7 +476,7 @@ Public Class CloParametersPanel
 
     Public Property SetOptic() As String
         Get
-            Return Me.hoursLabel.Text
+            Return Me.opticsCTextBox.Text
         End Get
         Set(ByVal value As String)
             Me.opticsCTextBox.Text = value
@@ -1372,14 +1372,13 @@ Public Class CloParametersPanel
 #Region "Event Management"
 
     ''' <summary>
-    ''' This handler also runs for the button that loses its check. The value depends on which
-    ''' button sent the event, not on Checked, so one switch raises DimmerationSelected for both
-    ''' buttons.
+    ''' This handler also runs for the button that loses its check, so one switch raises
+    ''' DimmerationSelected for both buttons, each time with the Yes button's Checked state.
     ''' </summary>
     Private Sub DimmerRadioButton_Checked(ByVal sender As Object, ByVal e As System.EventArgs) Handles dimNoRadioButton.CheckedChanged, dimYesRadioButton.CheckedChanged
         Dim value As Boolean = False
 
-        If sender.Equals(Me.dimYesRadioButton) Then
+        If Me.dimYesRadioButton.Checked Then
             value = True
         End If
 

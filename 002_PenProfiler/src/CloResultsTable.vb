@@ -28,7 +28,7 @@ Public Class CloResultsTable
         End Set
     End Property
 
-    <System.ComponentModel.DefaultValue(False)> _
+    <System.ComponentModel.DefaultValue(True)> _
      Public Property UsbButtonVisible() As Boolean
         Get
             Return _usbButtonVisible
@@ -58,6 +58,7 @@ Public Class CloResultsTable
             ' instead of the normal one.
             For i As Integer = 0 To ListView1.Items.Count - 1
                 Dim embUsbBtn As Button = ListView1.GetEmbeddedControl(USB_BUTTON_CONTROL_INDEX, i)
+                If embUsbBtn Is Nothing Then Continue For
                 embUsbBtn.Enabled = Value
                 If embUsbBtn.Enabled Then
                     embUsbBtn.BackgroundImage = My.Resources.quanorex_usb
@@ -354,12 +355,13 @@ Public Class CloResultsTable
             ' The bitmap covers the whole control, and a faint separator is drawn at the left edge
             ' of every column except the first, from the top of the header labels down to the
             ' bottom.
+            If Not img Is Nothing Then img.Dispose()
             img = New Bitmap(Me.Width, Me.Height, Drawing.Imaging.PixelFormat.Format32bppPArgb)
-            Using g As Graphics = Graphics.FromImage(img)
+            Using g As Graphics = Graphics.FromImage(img), linePen As New Pen(Color.FromArgb(240, 240, 240))
                 For Col As Integer = 1 To ListView1.Columns.Count - 1
                     Dim SPoint As New Point(GetColumnXLocation(Col), Label1.Location.Y)
                     Dim EPoint As New Point(GetColumnXLocation(Col), Me.Height)
-                    g.DrawLine(New Pen(Color.FromArgb(240, 240, 240)), SPoint, EPoint)
+                    g.DrawLine(linePen, SPoint, EPoint)
                 Next
             End Using
             e.Graphics.DrawImage(img, 0, 0)

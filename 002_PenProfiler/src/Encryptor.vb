@@ -14,7 +14,7 @@ Public Class Encryptor
     ''' <returns>New generated key by string.</returns>
     Public Shared Function GenerateKey() As String
         Dim desProvider As DESCryptoServiceProvider = CType(DES.Create(), DESCryptoServiceProvider)
-        Return System.Text.Encoding.ASCII.GetString(desProvider.Key)
+        Return System.Text.Encoding.GetEncoding(28591).GetString(desProvider.Key)
     End Function
 
     ''' <summary>
@@ -74,6 +74,7 @@ Public Class Encryptor
                             CryptoStreamMode.Read)
                 Dim sc As StreamingContext = New StreamingContext(StreamingContextStates.File)
                 Dim formatter As BinaryFormatter = New BinaryFormatter(Nothing, sc)
+                formatter.Binder = New CloFileBinder()
                 Dim sr As StreamReader = New StreamReader(cryptoStream)
 
                 result = formatter.Deserialize(sr.BaseStream)
@@ -84,4 +85,25 @@ Public Class Encryptor
 
         Return result
     End Function
+
+    ''' <summary>
+    ''' Admits only the types that the encrypted CLO files hold (the list MainForm saves and the
+    ''' optimizer writes: request, solutions, profile, place, additional info); any other type
+    ''' is refused.
+    ''' </summary>
+    Private Class CloFileBinder
+        Inherits SerializationBinder
+
+        Private Shared ReadOnly FileTypes As Type() = {GetType(ArrayList), GetType(Version),
+            GetType(OptmizerSaveConfigRequest), GetType(OptmizerRequest), GetType(OptmizerSolution), GetType(OptmizerSolution()),
+            GetType(ralroTix.CloOutData), GetType(ralroTix.CloOutData()), GetType(ralroTix.CloYearData), GetType(ralroTix.CloYearData()),
+            GetType(ralroTix.ProfileFile), GetType(ralroTix.MappointFile), GetType(AdditionalInfo)}
+
+        Public Overrides Function BindToType(assemblyName As String, typeName As String) As Type
+            For Each t As Type In FileTypes
+                If t.FullName = typeName Then Return t
+            Next
+            Throw New SerializationException("Unexpected type in the file: " & typeName)
+        End Function
+    End Class
 End Class

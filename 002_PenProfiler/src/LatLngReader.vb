@@ -107,6 +107,8 @@ Public Class LatLngReader
 
         Catch ex As Exception
             Return False
+        Finally
+            If Not sr Is Nothing Then sr.Close()
         End Try
         Return True
     End Function
