@@ -107,7 +107,7 @@ Public Class CloJobTests
     End Function
 
     ''' <summary>The efficient CLO row of the first line goes to the pen with that line and its own
-    ''' currents, and the pen read back shows that line.</summary>
+    ''' currents, and the pen read back shows that line, also as its row of the results.</summary>
     <Fact>
     Public Sub CloRowOfTheFirstLine_IsWrittenWithThatLine_AndReadsBackAsIt()
         Global.PenProfiler.My.MySettings.Default("PenFolder") = PenDir(True, True)
@@ -128,6 +128,9 @@ Public Class CloJobTests
             Assert.Equal(LineIds(0), read.ProductLineID)
             Assert.Equal(CUShort(777), read.OutputData(0).YearData(3).Current)
             Assert.Equal(LineIds(0), DirectCast(GetField(f, "cloConfig"), CloConfiguration).ProductLineID)
+            CallMethod(f, "PhaseGo", Phase("PHASE_SHOW_CLO_RESULTS"))
+            Pump(Function() f.TabControl1.SelectedTab Is f.cloResultsTabPage)
+            Assert.Equal(1, f.cloResultsTable.ListView1.Items.Count)
         End Using
     End Sub
 

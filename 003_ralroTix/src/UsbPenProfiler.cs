@@ -183,7 +183,7 @@ namespace ralroTix
 
         /// <summary>
         /// The CLO configuration of the last read, a new object on every get (null for a standard
-        /// configuration). OutputData holds one entry with the yearly currents the pen drives.
+        /// configuration). OutputData holds one entry, of its line and optic, with the yearly currents the pen drives.
         /// </summary>
         public CloConfiguration CloConfig
         {
@@ -472,6 +472,8 @@ namespace ralroTix
             clo.LedLifeTime = r.ReadInt32();
             clo.ProjectName = ReadFixed(r, CloConfiguration.PROJECT_NAME_MAX_SIZE);
             CloOutData output = new CloOutData();
+            output.ProductLineID = clo.ProductLineID;
+            output.OpticID = clo.OpticID;
             output.YearData = new CloYearData[r.ReadByte()];
             for (int i = 0; i < output.YearData.Length; i++)
                 output.YearData[i].Current = r.ReadUInt16();
