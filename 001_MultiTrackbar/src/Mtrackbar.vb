@@ -21,6 +21,10 @@ Public Class Mtrackbar
     Private mGap4 As Integer
     Private mNiddleMarginTop As Integer
     Private mNiddleMarginLeft As Integer = 4
+    ''' <summary>
+    ''' The width the markers were last laid out for, 0 before the first sizing.
+    ''' </summary>
+    Private mWidth As Integer
 
     ''' <summary>
     ''' Each read recomputes the shares from the current marker positions.
@@ -60,6 +64,8 @@ Public Class Mtrackbar
         End Get
         Set(ByVal Value As Integer)
             P1.Top = Value
+            P2.Top = Value
+            P3.Top = Value
             mNiddleMarginTop = Value
         End Set
     End Property
@@ -177,8 +183,8 @@ Public Class Mtrackbar
         ' P2 and P3 are pushed only when P1 moves right (new_x > P1.Left). This check reads P1's
         ' old Left, so it must run before P1.Left is assigned. Moving P1 left never pulls the
         ' others back.
-        If (new_x > P1.Left And new_x + 9 > P2.Left) Then P2.Left = new_x + 9
-        If (new_x > P1.Left And new_x + 9 + P2.Width > P3.Left) Then P3.Left = P2.Width + new_x + 9
+        If (new_x > P1.Left And new_x + P1.Width > P2.Left) Then P2.Left = new_x + P1.Width
+        If (new_x > P1.Left And new_x + P1.Width + P2.Width > P3.Left) Then P3.Left = P2.Width + new_x + P1.Width
         P1.Left = new_x
         SendMessage(P1.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P1.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
@@ -249,7 +255,7 @@ Public Class Mtrackbar
                SendMessage(P3.Handle, _
                 EM_GETEVENTMASK, 0, IntPtr.Zero)
 
-        If (new_x > P2.Left And new_x + 9 > P3.Left) Then P3.Left = new_x + 9
+        If (new_x > P2.Left And new_x + P2.Width > P3.Left) Then P3.Left = new_x + P2.Width
         If (new_x > P2.Left And new_x + 9 + P3.Width > Me.Width - mNiddleMarginLeft) Then P3.Left = P2.Width + new_x + 9
         ' When P2 moves left into P1, P1 is shifted so its right edge meets new_x.
         If new_x < P1.Left + P1.Width Then P1.Left = P1.Left - (P1.Left + P1.Width - new_x)
@@ -458,8 +464,17 @@ Public Class Mtrackbar
     End Sub
 
     Private Sub Mtrackbar_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
-        ' Every resize moves P1 back to its rest position. P2 and P3 are only pushed right, never
-        ' pulled back.
-        RedrawP1(mNiddleMarginLeft)
+        ' The first sizing moves P1 back to its rest position. Later ones scale each marker's
+        ' distance from its rest position by the new travel, so the shares stay as they were and a
+        ' marker at its right limit stays there.
+        Dim was As Long = WInterval() - Me.Width + mWidth
+        If was > 0 Then
+            P1.Left = P1RiposoDX() + (P1.Left - P1RiposoDX()) * WInterval() / was
+            P2.Left = P2RiposoDX() + (P2.Left - P2RiposoDX()) * WInterval() / was
+            P3.Left = P3RiposoDX() + (P3.Left - P3RiposoDX()) * WInterval() / was
+        Else
+            RedrawP1(mNiddleMarginLeft)
+        End If
+        mWidth = Me.Width
     End Sub
 End Class

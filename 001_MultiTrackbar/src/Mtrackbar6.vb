@@ -181,7 +181,7 @@ Public Class Mtrackbar6
     Dim mNiddleMarginTop As Integer
 
     ''' <summary>
-    ''' Only P1 is moved by this property; the other markers keep their own Top.
+    ''' Sets the Top of all five markers.
     ''' </summary>
     Public Property NiddleMarginTop() As Integer
 
@@ -191,6 +191,10 @@ Public Class Mtrackbar6
         End Get
         Set(ByVal value As Integer)
             Me.P1.Top = value
+            Me.P2.Top = value
+            Me.P3.Top = value
+            Me.P4.Top = value
+            Me.P5.Top = value
             mNiddleMarginTop = value
         End Set
 
@@ -198,6 +202,9 @@ Public Class Mtrackbar6
 
 
     Dim mNiddleMarginLeft As Integer = 4
+
+    ' The width the markers were last laid out for, 0 before the first sizing.
+    Dim mWidth As Integer
 
 
     ''' <summary>
@@ -255,7 +262,7 @@ Public Class Mtrackbar6
         Return Me.NiddleMarginLeft + P1.Width + P2.Width + P3.Width
     End Function
     Private Function P5RiposoDX() As Long
-        Return Me.NiddleMarginLeft + P1.Width + P2.Width + P3.Width + P5.Width
+        Return Me.NiddleMarginLeft + P1.Width + P2.Width + P3.Width + P4.Width
     End Function
 
 
@@ -347,10 +354,10 @@ Public Class Mtrackbar6
 
         ' Followers are pushed only when P1 moves right and would run into them; a move to the
         ' left leaves them in place.
-        If new_x > P1.Left And new_x + 9 > P2.Left Then P2.Left = new_x + 9
-        If new_x > P1.Left And new_x + 9 + P2.Width > P3.Left Then P3.Left = P2.Width + new_x + 9
-        If new_x > P1.Left And new_x + 9 + P2.Width + P3.Width > P4.Left Then P4.Left = P3.Width + P2.Width + new_x + 9
-        If new_x > P1.Left And new_x + 9 + P2.Width + P3.Width + P4.Width > P5.Left Then P5.Left = P4.Width + P3.Width + P2.Width + new_x + 9
+        If new_x > P1.Left And new_x + P1.Width > P2.Left Then P2.Left = new_x + P1.Width
+        If new_x > P1.Left And new_x + P1.Width + P2.Width > P3.Left Then P3.Left = P2.Width + new_x + P1.Width
+        If new_x > P1.Left And new_x + P1.Width + P2.Width + P3.Width > P4.Left Then P4.Left = P3.Width + P2.Width + new_x + P1.Width
+        If new_x > P1.Left And new_x + P1.Width + P2.Width + P3.Width + P4.Width > P5.Left Then P5.Left = P4.Width + P3.Width + P2.Width + new_x + P1.Width
 
         ' P1.Left is assigned only after the push checks, because each check compares new_x with
         ' the old P1.Left to tell a move to the right from a move to the left.
@@ -450,9 +457,9 @@ Public Class Mtrackbar6
         SendMessage(P5.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
         previr = SendMessage(P5.Handle, EM_GETEVENTMASK, 0, 0)
 
-        If new_x > P2.Left And new_x + 9 > P3.Left Then P3.Left = new_x + 9
-        If new_x > P2.Left And new_x + 9 + P3.Width > P4.Left Then P4.Left = P3.Width + new_x + 9
-        If new_x > P2.Left And new_x + 9 + P3.Width + P4.Width > P5.Left Then P5.Left = P4.Width + P3.Width + new_x + 9
+        If new_x > P2.Left And new_x + P2.Width > P3.Left Then P3.Left = new_x + P2.Width
+        If new_x > P2.Left And new_x + P2.Width + P3.Width > P4.Left Then P4.Left = P3.Width + new_x + P2.Width
+        If new_x > P2.Left And new_x + P2.Width + P3.Width + P4.Width > P5.Left Then P5.Left = P4.Width + P3.Width + new_x + P2.Width
         ' A move left into P1 packs P1 directly before P2. For example, with P2 going to 50 and P1
         ' 10 wide, P1.Left becomes 40.
         If new_x < P1.Left + P1.Width Then
@@ -546,8 +553,8 @@ Public Class Mtrackbar6
         previr = SendMessage(P5.Handle, EM_GETEVENTMASK, 0, 0)
 
 
-        If new_x > P3.Left And new_x + 9 > P4.Left Then P4.Left = new_x + 9
-        If new_x > P3.Left And new_x + 9 + P4.Width > P5.Left Then P5.Left = P4.Width + new_x + 9
+        If new_x > P3.Left And new_x + P3.Width > P4.Left Then P4.Left = new_x + P3.Width
+        If new_x > P3.Left And new_x + P3.Width + P4.Width > P5.Left Then P5.Left = P4.Width + new_x + P3.Width
         ' A move left cascades: P2 is packed before P3, and then P1 before P2 only if P2 now
         ' overlaps it.
         If new_x < P2.Left + P2.Width Then
@@ -642,7 +649,7 @@ Public Class Mtrackbar6
         previr = SendMessage(P5.Handle, EM_GETEVENTMASK, 0, 0)
 
 
-        If new_x > P4.Left And new_x + 9 > P5.Left Then P5.Left = new_x + 9
+        If new_x > P4.Left And new_x + P4.Width > P5.Left Then P5.Left = new_x + P4.Width
         ' The same leftward cascade, starting with P3 and stopping at the first marker that no
         ' longer overlaps.
         If new_x < P3.Left + P3.Width Then
@@ -930,11 +937,21 @@ Public Class Mtrackbar6
     End Sub
 
     ''' <summary>
-    ''' On every resize P1 returns to the left margin and the other markers keep their pixel
-    ''' positions. The exception is when P1 was left of the margin, in which case they are pushed.
+    ''' The first sizing returns P1 to the left margin. Later ones scale each marker's distance
+    ''' from its rest position by the new travel, so the six shares stay as they were.
     ''' </summary>
     Private Sub Mtrackbar_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
-        RedrawP1(mNiddleMarginLeft)
+        Dim was As Long = WInterval() - Me.Width + mWidth
+        If was > 0 Then
+            P1.Left = P1RiposoDX() + (P1.Left - P1RiposoDX()) * WInterval() / was
+            P2.Left = P2RiposoDX() + (P2.Left - P2RiposoDX()) * WInterval() / was
+            P3.Left = P3RiposoDX() + (P3.Left - P3RiposoDX()) * WInterval() / was
+            P4.Left = P4RiposoDX() + (P4.Left - P4RiposoDX()) * WInterval() / was
+            P5.Left = P5RiposoDX() + (P5.Left - P5RiposoDX()) * WInterval() / was
+        Else
+            RedrawP1(mNiddleMarginLeft)
+        End If
+        mWidth = Me.Width
     End Sub
 
     ''' <summary>

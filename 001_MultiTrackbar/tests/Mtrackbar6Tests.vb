@@ -30,6 +30,18 @@ Public Class Mtrackbar6Tests
     End Sub
 
     <Fact>
+    Public Sub ResizeKeepsTheShares()
+        Using bar As Mtrackbar6 = SpreadBar()
+            bar.Gap2 = 30
+            Dim before() As Integer = {bar.Gap1, bar.Gap2, bar.Gap3, bar.Gap4, bar.Gap5, bar.Gap6}
+            Assert.True(before(0) > 0)
+            ' Doubles the travel, so each marker's distance from its rest position doubles exactly.
+            bar.Width = 2 * bar.Width - 2 * bar.NiddleMarginLeft - 5 * bar.Controls("P1").Width
+            Assert.Equal(before, New Integer() {bar.Gap1, bar.Gap2, bar.Gap3, bar.Gap4, bar.Gap5, bar.Gap6})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SharesNeverTotalAbove100()
         Using bar As Mtrackbar6 = SpreadBar()
             Assert.InRange(Total(bar), 95, 100)
