@@ -113,6 +113,8 @@ Public Class DimPanelEdit
             ' Converts the percentage back to 0..255, e.g. 50% gives 255*50/100 = 127.5, which
             ' Math.Round takes to 128.
             _mMyValue = System.Math.Round(255 * _shownValue / 100)
+            ' The minimum percentage can convert back below MinValue: MinValue 6 is 2%, which gives 5.
+            If (_mMyValue < _minValue) Then _mMyValue = _minValue
             Ldimmer.Text = _shownValue.ToString + "%"
         End Set
     End Property

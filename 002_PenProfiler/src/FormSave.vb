@@ -180,6 +180,7 @@ Public Class FormSave
             Next
         Next
 
+        Me.t.SetToolTip(Me.Tfilename, "")
         Me.cmdOk.Enabled = True
     End Sub
 

@@ -430,7 +430,7 @@ Public Class LanguageStrings
                                                                    "MF - Maintenance Factor:" & vbCrLf & _
                                                                    "maintenance factor automatically achieved as a product of previous values.", _
                                                                  "LLMF - Lamp Lumen Maintenance Factor:" & vbCrLf & _
-                                                                   "steht für die Abnahme des Lichtstroms der LEDs im Laufe der Zeit." & _
+                                                                   "steht für die Abnahme des Lichtstroms der LEDs im Laufe der Zeit." & vbCrLf & _
                                                                    "Der CLO-Algorithmus garantiert, dass dieser Wert gleich 1 ist." & vbCrLf & vbCrLf & _
                                                                    "LSF - Lamp survivor factor:" & vbCrLf & _
                                                                    "stellt den Prozentsatz von funktionierenden LEDs nach einer gewissen Installationsdauer dar." & vbCrLf & vbCrLf & _
@@ -502,7 +502,7 @@ Public Class LanguageStrings
 
     Public Shared StrUsbCommunicationError() As String = {"Errore di comunicazione USB", _
                                                           "Erreur de communication USB", _
-                                                          "Errore di comunicazione USB", _
+                                                          "USB communication error", _
                                                           "USB-Kommunikationsfehler", _
                                                           "Error de comunicación USB"}
 

@@ -77,7 +77,7 @@ Public Class LordalorButton
                     ' leave and enable transitions keep showing the checked look.
                     images(_buttonType).UpLabelImg = My.Resources.quanorex_labelchecked_up_round2
                 Else
-                    images(_buttonType).UpLabelImg = My.Resources.quanorex_up_label_toolbar
+                    images(_buttonType).UpLabelImg = If(_buttonType = LordalorButtonType.DefaultType, My.Resources.quanorex_label_up_round2, My.Resources.quanorex_up_label_toolbar)
                 End If
                 Panel1.BackgroundImage = images(_buttonType).UpLabelImg
                 Refresh()
@@ -130,14 +130,17 @@ Public Class LordalorButton
         For Each img As LordalorButtonImages In images
             For i = 1 To factor
                 img.UpArrowImg.RotateFlip(RotateFlipType.Rotate90FlipNone)
+                img.DownArrowImg.RotateFlip(RotateFlipType.Rotate90FlipNone)
                 img.DisabledArrowImg.RotateFlip(RotateFlipType.Rotate90FlipNone)
+                img.ClickedArrowImg.RotateFlip(RotateFlipType.Rotate90FlipNone)
             Next
         Next
     End Sub
 
     Private Sub Handles_ButtonTypeChangedEvent() Handles Me.ButtonTypeChanged
-        PictureBox1.Image = images(_buttonType).UpArrowImg
-        Panel1.BackgroundImage = images(_buttonType).UpLabelImg
+        PictureBox1.Image = If(_enabled, images(_buttonType).UpArrowImg, images(_buttonType).DisabledArrowImg)
+        Panel1.BackgroundImage = If(_enabled, images(_buttonType).UpLabelImg, images(_buttonType).DisabledLabelImg)
+        PictureBox2.Image = If(_enabled, images(_buttonType).UpLabelRightImg, images(_buttonType).DisabledLabelRightImg)
     End Sub
 
     Public Property ButtonType() As LordalorButtonType
@@ -266,8 +269,8 @@ Public Class LordalorButton
     Private Sub Label1_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp, PictureBox2.MouseUp, PictureBox1.MouseUp, Panel2.MouseUp, Panel1.MouseUp, Label1.MouseUp
         If Not _enabled Then Return
         ' Only the vertical position in the sender's coordinates is tested. A release outside
-        ' 1..32 restores the up look and raises no Click.
-        If e.Y > 0 And e.Y < 33 Then
+        ' 1..Height-1 restores the up look and raises no Click.
+        If e.Y > 0 And e.Y < Height Then
             PictureBox1.Image = images(_buttonType).DownArrowImg
             Panel1.BackgroundImage = images(_buttonType).DownLabelImg
             PictureBox2.Image = images(_buttonType).DownLabelRightImg
@@ -277,7 +280,7 @@ Public Class LordalorButton
             PictureBox1.Image = images(_buttonType).UpArrowImg
             Panel1.BackgroundImage = images(_buttonType).UpLabelImg
             PictureBox2.Image = images(_buttonType).UpLabelRightImg
-            Label1.ForeColor = Color.FromArgb(CType(231, Byte), CType(55, Byte), CType(45, Byte))
+            Label1.ForeColor = Color.White
         End If
     End Sub
 

@@ -64,6 +64,8 @@ Partial Public Class QuanorexUpdateManager
         If disposing Then
             _timer.Dispose()
             _quanorexWeb.Dispose()
+            _quanorexMsgBox.Dispose()
+            _webClient.Dispose()
         End If
     End Sub
     Public Overloads Sub Dispose() Implements IDisposable.Dispose
@@ -154,6 +156,8 @@ Partial Public Class QuanorexUpdateManager
 
         ' Creazione web service
         _quanorexWeb = New com.ralrotix.wsapvchk.ralroTixCheckVersionApplication
+        ' The requests are synchronous, so the timer cannot tick while one waits: the proxy gives up after the same time
+        _quanorexWeb.Timeout = _timer.Interval
         AddHandler _quanorexWeb.CheckVersionApplicationCompleted, AddressOf QuanorexWeb_CheckVersionApplicationCompletedHandler  'handle evento al ritorno richiesta CheckVersion
         AddHandler _quanorexWeb.GetCLOLinesOpticsCompleted, AddressOf QuanorexWeb_GetCLOLinesOpticsCompletedHandler    'handle evento al ritorno richiesta GetCLOLinesOptics
         AddHandler _quanorexWeb.GetCLOEvvanixCodeCompleted, AddressOf QuanorexWeb_GetCLOEvvanixCodeCompletedHandler   'handle evento al ritorno richiesta GetCLOEvvanixCode
@@ -180,7 +184,7 @@ Partial Public Class QuanorexUpdateManager
     ' Handle Tick Timer Event: cancel WebRequest in case of Server doesn't give back any response
     Private Sub Timer_TickHandler(ByVal sender As Object, ByVal e As EventArgs)
         _timer.Enabled = False
-        _quanorexWeb.CancelAsync(New Object)
+        _quanorexWeb.Abort()
     End Sub
 #End Region
 
