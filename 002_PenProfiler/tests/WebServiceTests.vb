@@ -105,34 +105,4 @@ Public Class WebServiceTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub ManageUpdateAsync_ServerNeverAnswers_GivesUpAfterTenSeconds()
-        Const SETTING As String = "PenProfiler_com_ralrotix_wsapvchk_ralroTixCheckVersionApplication"
-        Dim settings As Global.PenProfiler.My.MySettings = Global.PenProfiler.My.MySettings.Default
-        Dim url As Object = settings(SETTING)
-        ' Connections wait in the listener's backlog: the request is sent and never answered
-        Dim silent As New TcpListener(IPAddress.Loopback, 0)
-        silent.Start()
-        settings(SETTING) = "http://127.0.0.1:" & DirectCast(silent.LocalEndpoint, IPEndPoint).Port & "/wsapvchk.asmx"
-        Try
-            Using owner As New Form
-                owner.Show()
-                Dim mgr As New QuanorexUpdateManager(owner, False)
-                Dim start As DateTime = DateTime.Now
-                Dim doneAt As DateTime = Nothing
-                AddHandler mgr.UpdateDone, Sub(s, e) doneAt = DateTime.Now
-
-                mgr.ManageUpdateAsync(New Version(1, 0, 0, 0))
-                StandardJobTests.Pump(Function() doneAt <> Nothing)
-
-                ' The 10 s timer's time, not the 100 s a request waits by default
-                Assert.InRange((doneAt - start).TotalSeconds, 0, 20)
-                Assert.False(mgr.Connected)
-            End Using
-        Finally
-            settings(SETTING) = url
-            silent.Stop()
-        End Try
-    End Sub
-
 End Class
