@@ -62,12 +62,6 @@ Public Class CloJobTests
         CallMethod(f, "LoadCloConfigFileDlg", Path.Combine(dir, "roundtrip.xml"))
     End Sub
 
-    Private Shared Function TempDir() As String
-        Dim dir As String = Path.Combine(Path.GetTempPath(), "CloJobTests_" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(dir)
-        Return dir
-    End Function
-
     <Fact>
     Public Sub SavedCloFile_LoadsBackWithTheSixConfigurations()
         Dim dir As String = TempDir()

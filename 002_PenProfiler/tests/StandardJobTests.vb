@@ -47,7 +47,7 @@ Public Class StandardJobTests
         Application.DoEvents()
     End Sub
 
-    Private Shared Function TempDir() As String
+    Friend Shared Function TempDir() As String
         Dim dir As String = Path.Combine(Path.GetTempPath(), "StandardJobTests_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Return dir
