@@ -331,26 +331,26 @@ Public Class Mtrackbar6
     End Function
 
     Private Sub RedrawP1(ByVal new_x As Long)
-        Dim previr As IntPtr
+        Dim oldeventmask As IntPtr
 
-        previr = IntPtr.Zero
+        oldeventmask = IntPtr.Zero
         ' Painting of each marker is turned off with WM_SETREDRAW and wParam 0 while several Left
         ' values change, then turned back on with wParam 1. The Refresh calls at the end then
         ' repaint the markers and the control.
         SendMessage(P1.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P1.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P1.Handle, EM_GETEVENTMASK, 0, 0)
 
         SendMessage(P2.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P2.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P2.Handle, EM_GETEVENTMASK, 0, 0)
 
         SendMessage(P3.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P3.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P3.Handle, EM_GETEVENTMASK, 0, 0)
 
         SendMessage(P4.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P4.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P4.Handle, EM_GETEVENTMASK, 0, 0)
 
         SendMessage(P5.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P5.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P5.Handle, EM_GETEVENTMASK, 0, 0)
 
         ' Followers are pushed only when P1 moves right and would run into them; a move to the
         ' left leaves them in place.
@@ -363,20 +363,20 @@ Public Class Mtrackbar6
         ' the old P1.Left to tell a move to the right from a move to the left.
         P1.Left = new_x
 
-        SendMessage(P1.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P1.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P1.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
 
 
-        SendMessage(P2.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P2.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P2.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
 
-        SendMessage(P3.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P3.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P3.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
 
-        SendMessage(P4.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P4.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P4.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
 
-        SendMessage(P5.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P5.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P5.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
 
         P1.Refresh()
@@ -439,23 +439,23 @@ Public Class Mtrackbar6
 
     Private Sub RedrawP2(ByVal new_x As Long)
 
-        Dim previr As IntPtr
+        Dim oldeventmask As IntPtr
 
-        previr = IntPtr.Zero
+        oldeventmask = IntPtr.Zero
         SendMessage(P1.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P1.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P1.Handle, EM_GETEVENTMASK, 0, 0)
 
         SendMessage(P2.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P2.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P2.Handle, EM_GETEVENTMASK, 0, 0)
 
         SendMessage(P3.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P3.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P3.Handle, EM_GETEVENTMASK, 0, 0)
 
         SendMessage(P4.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P4.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P4.Handle, EM_GETEVENTMASK, 0, 0)
 
         SendMessage(P5.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P5.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P5.Handle, EM_GETEVENTMASK, 0, 0)
 
         If new_x > P2.Left And new_x + P2.Width > P3.Left Then P3.Left = new_x + P2.Width
         If new_x > P2.Left And new_x + P2.Width + P3.Width > P4.Left Then P4.Left = P3.Width + new_x + P2.Width
@@ -468,19 +468,19 @@ Public Class Mtrackbar6
 
         P2.Left = new_x
 
-        SendMessage(P1.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P1.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P1.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
 
 
-        SendMessage(P2.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P2.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P2.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
 
-        SendMessage(P3.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P3.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P3.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
 
-        SendMessage(P4.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P4.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P4.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
-        SendMessage(P5.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P5.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P5.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
 
         P1.Refresh()
@@ -534,23 +534,23 @@ Public Class Mtrackbar6
 
     Private Sub RedrawP3(ByVal new_x As Long)
 
-        Dim previr As IntPtr
+        Dim oldeventmask As IntPtr
 
-        previr = IntPtr.Zero
+        oldeventmask = IntPtr.Zero
         SendMessage(P1.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P1.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P1.Handle, EM_GETEVENTMASK, 0, 0)
 
         SendMessage(P2.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P2.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P2.Handle, EM_GETEVENTMASK, 0, 0)
 
         SendMessage(P3.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P3.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P3.Handle, EM_GETEVENTMASK, 0, 0)
 
         SendMessage(P4.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P4.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P4.Handle, EM_GETEVENTMASK, 0, 0)
 
         SendMessage(P5.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P5.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P5.Handle, EM_GETEVENTMASK, 0, 0)
 
 
         If new_x > P3.Left And new_x + P3.Width > P4.Left Then P4.Left = new_x + P3.Width
@@ -566,19 +566,19 @@ Public Class Mtrackbar6
 
         P3.Left = new_x
 
-        SendMessage(P1.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P1.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P1.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
 
 
-        SendMessage(P2.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P2.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P2.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
 
-        SendMessage(P3.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P3.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P3.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
 
-        SendMessage(P4.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P4.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P4.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
-        SendMessage(P5.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P5.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P5.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
 
         P1.Refresh()
@@ -630,23 +630,23 @@ Public Class Mtrackbar6
     End Function
 
     Private Sub RedrawP4(ByVal new_x As Long)
-        Dim previr As IntPtr
+        Dim oldeventmask As IntPtr
 
-        previr = IntPtr.Zero
+        oldeventmask = IntPtr.Zero
         SendMessage(P1.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P1.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P1.Handle, EM_GETEVENTMASK, 0, 0)
 
         SendMessage(P2.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P2.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P2.Handle, EM_GETEVENTMASK, 0, 0)
 
         SendMessage(P3.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P3.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P3.Handle, EM_GETEVENTMASK, 0, 0)
 
         SendMessage(P4.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P4.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P4.Handle, EM_GETEVENTMASK, 0, 0)
 
         SendMessage(P5.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P5.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P5.Handle, EM_GETEVENTMASK, 0, 0)
 
 
         If new_x > P4.Left And new_x + P4.Width > P5.Left Then P5.Left = new_x + P4.Width
@@ -664,19 +664,19 @@ Public Class Mtrackbar6
 
         P4.Left = new_x
 
-        SendMessage(P1.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P1.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P1.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
 
 
-        SendMessage(P2.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P2.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P2.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
 
-        SendMessage(P3.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P3.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P3.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
 
-        SendMessage(P4.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P4.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P4.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
-        SendMessage(P5.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P5.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P5.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
 
         P1.Refresh()
@@ -727,23 +727,23 @@ Public Class Mtrackbar6
     End Function
     Private Sub RedrawP5(ByVal new_x As Long)
 
-        Dim previr As IntPtr
+        Dim oldeventmask As IntPtr
 
-        previr = IntPtr.Zero
+        oldeventmask = IntPtr.Zero
         SendMessage(P1.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P1.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P1.Handle, EM_GETEVENTMASK, 0, 0)
 
         SendMessage(P2.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P2.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P2.Handle, EM_GETEVENTMASK, 0, 0)
 
         SendMessage(P3.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P3.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P3.Handle, EM_GETEVENTMASK, 0, 0)
 
         SendMessage(P4.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P4.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P4.Handle, EM_GETEVENTMASK, 0, 0)
 
         SendMessage(P5.Handle, WM_SETREDRAW, 0, IntPtr.Zero)
-        previr = SendMessage(P5.Handle, EM_GETEVENTMASK, 0, 0)
+        oldeventmask = SendMessage(P5.Handle, EM_GETEVENTMASK, 0, 0)
 
         ' The same leftward cascade, starting with P4.
         If new_x < P4.Left + P4.Width Then
@@ -763,18 +763,18 @@ Public Class Mtrackbar6
 
         P5.Left = new_x
 
-        SendMessage(P1.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P1.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P1.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
 
-        SendMessage(P2.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P2.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P2.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
 
-        SendMessage(P3.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P3.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P3.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
 
-        SendMessage(P4.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P4.Handle, EM_SETEVENTMASK, 0, oldeventmask)
         SendMessage(P4.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
-        SendMessage(P5.Handle, EM_SETEVENTMASK, 0, previr)
+        SendMessage(P5.Handle, EM_SETEVENTMASK, 0, oldeventmask)
 
         SendMessage(P5.Handle, WM_SETREDRAW, 1, IntPtr.Zero)
 
