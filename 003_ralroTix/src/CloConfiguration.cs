@@ -113,9 +113,9 @@ namespace ralroTix
         {
             MappointFile mpf = new MappointFile();
             mpf.LatitudeDegree = 41;
-            mpf.LatitudeMinutes =  (byte)54;
-            mpf.LongitudeDegree =  (short)-12;
-            mpf.LongitudeMinutes = (byte)29;
+            mpf.LatitudeMinutes = 54;
+            mpf.LongitudeDegree = -12;
+            mpf.LongitudeMinutes = 29;
             mpf.OffsetToUTC = - 1;
             return mpf;
         }
@@ -332,7 +332,7 @@ namespace ralroTix
         public int RealCloConsumption(double avgDim)
         { 
             // Worked example: cloConsumption 200 with avgDim 0.75 gives Math.Round(150.0) = 150.
-            return (int) Math.Round((double) cloConsumption * avgDim);
+            return (int) Math.Round(cloConsumption * avgDim);
         }
 
         public ushort CalcCO2Saving(double avgDim)
