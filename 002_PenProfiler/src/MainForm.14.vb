@@ -3,8 +3,6 @@ Option Explicit On
 Imports System.ComponentModel
 Imports System.Security.Permissions
 Imports CForms
-Imports CForms.Config
-Imports UsbPenProfiler
 Imports ralroTix
 
 Partial Public Class MainForm

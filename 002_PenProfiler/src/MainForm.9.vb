@@ -1,7 +1,6 @@
 Option Explicit On 
 Imports System.Security.Cryptography
 Imports CForms
-Imports CLOProfiler
 
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
