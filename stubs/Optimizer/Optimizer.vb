@@ -1,11 +1,11 @@
 ' Stands in for the maker's online CLO optimizer. That server takes a project's lighting
 ' parameters and returns the configuration file the program imports in CLO mode ("Import a new
-' configuration", MainForm.13.vb CloMenuFileButton_Click -> LoadCloConfigFileDlg). This program
+' configuration", MainForm.ConfigLoading.vb CloMenuFileButton_Click -> LoadCloConfigFileDlg). This program
 ' writes such a file from the parameters given on its command line, in the program's own format:
 ' the program's Encryptor with the program's key over a BinaryFormatter ArrayList whose item 0 is
 ' an OptmizerSaveConfigRequest (the OptmizerRequest and the Solution array), followed, with
 ' dimming, by the profile, the location and the AdditionalInfo, as the program itself saves a CLO
-' configuration (MainForm.4.vb, MainForm.11.vb SaveFile).
+' configuration (MainForm.4.vb, MainForm.ArchiveFiles.vb SaveFile).
 '
 ' The figures come from plain formulae, per product line and per kind (economic, efficient), each
 ' kind with its own efficacy eta (lm/W); P_full is the line's full power (W):
