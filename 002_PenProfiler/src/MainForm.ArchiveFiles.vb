@@ -518,7 +518,7 @@ Partial Public Class MainForm
 		End If
 	End Sub
 
-	Private Sub importConfigButton_TextChanged(sender As System.Object, e As System.EventArgs) Handles saveConfigButton.TextChanged
+	Private Sub SaveConfigButton_TextChanged(sender As System.Object, e As System.EventArgs) Handles saveConfigButton.TextChanged
 		saveConfigButton.Location = New Point(saveConfigButton.Parent.Width - 1 - (saveConfigButton.Width), saveConfigButton.Location.Y)
 	End Sub
 

@@ -540,7 +540,7 @@ nextelement:
 
     End Sub
 
-    Private Sub TabForeColors()
+    Private Sub UncheckQuanorexTabs()
         Dim bt1 As LordalorButton
         ' Every tab button is cleared so the caller can check just one.
         For Each bt1 In quanorexTabs
@@ -565,7 +565,7 @@ nextelement:
     End Sub
 
     Private Sub Tab5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles quanorexTab5.Click
-        TabForeColors()
+        UncheckQuanorexTabs()
         quanorexTab5.Checked = True
         dimProfilesTabControl.SelectTab(TabPage5)
     End Sub

@@ -415,7 +415,7 @@ Partial Public Class MainForm
             modificationEnabled = False
         End Try
     End Sub
-    Private Sub Panel2_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub Form1_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
         If Not _enabled Then Return
         ' The hit area spans X 25 to 166 and Y 5 to 51, bounds excluded. It must match the area
         ' tested in Form1_Click.

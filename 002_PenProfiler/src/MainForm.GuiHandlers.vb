@@ -29,19 +29,19 @@ Partial Public Class MainForm
     ''' <summary>
     ''' Checkboxes 1 to 4 map to profile tab indices 0 to 3.
     ''' </summary>
-    Private Sub RadioButtons1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles midnightCheckBox1.Click
+    Private Sub MidnightCheckBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles midnightCheckBox1.Click
         ManageProfileTabSwitch(0)
     End Sub
 
-    Private Sub RadioButtons2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles midnightCheckBox2.Click
+    Private Sub MidnightCheckBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles midnightCheckBox2.Click
         ManageProfileTabSwitch(1)
     End Sub
 
-    Private Sub RadioButtons3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles midnightCheckBox3.Click
+    Private Sub MidnightCheckBox3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles midnightCheckBox3.Click
         ManageProfileTabSwitch(2)
     End Sub
 
-    Private Sub RadioButtons4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles midnightCheckBox4.Click
+    Private Sub MidnightCheckBox4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles midnightCheckBox4.Click
         ManageProfileTabSwitch(3)
     End Sub
 
@@ -684,7 +684,7 @@ Partial Public Class MainForm
         Cursor = Cursors.Arrow
     End Sub
 
-    Private Sub AndPrt_LordalorButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles toolstripLordalorButton.Click
+    Private Sub ToolstripLordalorButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles toolstripLordalorButton.Click
         toolstripLordalorButton.Visible = False
         Select Case backButtonMode
             Case BackButtonModeEnum.BackToLanguageMenu

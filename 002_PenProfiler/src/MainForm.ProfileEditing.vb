@@ -98,7 +98,7 @@ Partial Public Class MainForm
         ' ratio suffix.
         If currWindow <> WindowEnum.CloProfileWindow Then microscopic_free_label = " (1:3)"
 
-        TabForeColors()
+        UncheckQuanorexTabs()
         quanorexTabs(index).Checked = True
         dimProfilesTabControl.SelectTab(_currTabPage(index))
         ' One checkbox exists per index. It is moved onto the selected page so it shows with that

@@ -327,7 +327,7 @@ Partial Public Class MainForm
         AddHandler Me.Load, AddressOf Form1_Load
         AddHandler Me.MouseDown, AddressOf Form1_MouseDown
         AddHandler Me.MouseClick, AddressOf Form1_Click
-        AddHandler Me.MouseMove, AddressOf Panel2_MouseMove
+        AddHandler Me.MouseMove, AddressOf Form1_MouseMove
         AddHandler Me.Resize, AddressOf Form1_Resize
         AddHandler cloInputParamsTabPage.Resize, AddressOf CloInputParamsTabPage_Resize
         AddHandler productSelectionTabPage.Resize, AddressOf ProductSelectionTabPage_Resize

@@ -135,7 +135,7 @@ Public Class StandardJobTests
     Public Sub MidnightProfile_AddsAndRemovesPanels_AndComposesBothColumns()
         Using f As MainForm = StandardForm()
             f.midnightCheckBox1.Checked = True
-            CallMethod(f, "RadioButtons1_Click", f.midnightCheckBox1, EventArgs.Empty)
+            CallMethod(f, "MidnightCheckBox1_Click", f.midnightCheckBox1, EventArgs.Empty)
             Assert.Same(f.TabPage1b, f.dimProfilesTabControl.SelectedTab)
 
             CallMethod(f, "AddSx_Click", f.AddSx1b, EventArgs.Empty)
@@ -158,7 +158,7 @@ Public Class StandardJobTests
     Public Sub SwitchingProfileTabs_KeepsEachProfilesPanels()
         Using f As MainForm = StandardForm()
             f.midnightCheckBox1.Checked = True
-            CallMethod(f, "RadioButtons1_Click", f.midnightCheckBox1, EventArgs.Empty)
+            CallMethod(f, "MidnightCheckBox1_Click", f.midnightCheckBox1, EventArgs.Empty)
             CallMethod(f, "AddSx_Click", f.AddSx1b, EventArgs.Empty)
             CallMethod(f, "Tab4_Click", f.quanorexTab4, EventArgs.Empty)
             Assert.Same(f.TabPage4b, f.dimProfilesTabControl.SelectedTab)
@@ -232,7 +232,7 @@ Public Class StandardJobTests
             Assert.Equal(0, f.dataGrid1.Rows.Count)
 
             ' Back from the archive page reaches the profiles page
-            CallMethod(f, "AndPrt_LordalorButton1_Click", f.toolstripLordalorButton, EventArgs.Empty)
+            CallMethod(f, "ToolstripLordalorButton_Click", f.toolstripLordalorButton, EventArgs.Empty)
             Pump(Function() f.TabControl1.SelectedTab Is f.dimProfilesTabPage)
             Assert.Same(f.dimProfilesTabPage, f.TabControl1.SelectedTab)
         End Using
