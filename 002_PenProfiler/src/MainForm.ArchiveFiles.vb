@@ -149,10 +149,10 @@ Partial Public Class MainForm
 
 		If maxFontSize <= minFontSize Then Return f
 
-		Dim proportionW As Single = layoutSize.Height / extent.Height
-		Dim proportionH As Single = layoutSize.Width / extent.Width
+		Dim proportionH As Single = layoutSize.Height / extent.Height
+		Dim proportionW As Single = layoutSize.Width / extent.Width
 
-		proportion = If(proportionW < proportionH, proportionW, proportionH)
+		proportion = If(proportionH < proportionW, proportionH, proportionW)
 		guessedSize = f.Size * proportion
 
 		If guessedSize < minFontSize Then

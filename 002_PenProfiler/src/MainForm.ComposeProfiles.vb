@@ -151,7 +151,7 @@ Partial Public Class MainForm
         Dim row As Boolean
         Dim nextDim As DimPanelEdit
 
-        Dim ix2 As Integer
+        Dim panelIndex As Integer
 
         Dim j As Integer
 
@@ -160,14 +160,14 @@ Partial Public Class MainForm
 
         Dim myCurrentPanel As DimPanel
 
-        Dim mytrpar As MultiTrackbar.Mtrackbar6
+        Dim trackbar As MultiTrackbar.Mtrackbar6
 
-        ix2 = 0
+        panelIndex = 0
 
         myFlowLayoutSX = Flow1
         myFlowLayoutDX = FlowDx4b
 
-        mytrpar = Mtrackbar61
+        trackbar = Mtrackbar61
 
         For j = 0 To 3
 
@@ -207,19 +207,19 @@ Partial Public Class MainForm
                 Select Case j
                     Case 0
                         myFlowLayoutSX = Flow1
-                        mytrpar = Mtrackbar61
+                        trackbar = Mtrackbar61
 
                     Case 1
                         myFlowLayoutSX = Flow2
-                        mytrpar = Mtrackbar62
+                        trackbar = Mtrackbar62
 
                     Case 2
                         myFlowLayoutSX = Flow3
-                        mytrpar = Mtrackbar63
+                        trackbar = Mtrackbar63
 
                     Case 3
                         myFlowLayoutSX = Flow4
-                        mytrpar = Mtrackbar64
+                        trackbar = Mtrackbar64
 
                 End Select
 
@@ -228,19 +228,19 @@ Partial Public Class MainForm
                 ' stopping at the first nonzero one. Gap1=0, Gap2=0, Gap3=15 gives 4. A zero gap
                 ' after a nonzero one does not lower it.
                 Myprofiles(j).IntervalNum = 6
-                If mytrpar.Gap1 = 0 Then
+                If trackbar.Gap1 = 0 Then
                     Myprofiles(j).IntervalNum -= 1
                 End If
-                If (mytrpar.Gap1 = 0) And (mytrpar.Gap2 = 0) Then
+                If (trackbar.Gap1 = 0) And (trackbar.Gap2 = 0) Then
                     Myprofiles(j).IntervalNum -= 1
                 End If
-                If (mytrpar.Gap1 = 0) And (mytrpar.Gap2 = 0) And (mytrpar.Gap3 = 0) Then
+                If (trackbar.Gap1 = 0) And (trackbar.Gap2 = 0) And (trackbar.Gap3 = 0) Then
                     Myprofiles(j).IntervalNum -= 1
                 End If
-                If (mytrpar.Gap1 = 0) And (mytrpar.Gap2 = 0) And (mytrpar.Gap3 = 0) And (mytrpar.Gap4 = 0) Then
+                If (trackbar.Gap1 = 0) And (trackbar.Gap2 = 0) And (trackbar.Gap3 = 0) And (trackbar.Gap4 = 0) Then
                     Myprofiles(j).IntervalNum -= 1
                 End If
-                If (mytrpar.Gap1 = 0) And (mytrpar.Gap2 = 0) And (mytrpar.Gap3 = 0) And (mytrpar.Gap4 = 0) And (mytrpar.Gap5 = 0) Then
+                If (trackbar.Gap1 = 0) And (trackbar.Gap2 = 0) And (trackbar.Gap3 = 0) And (trackbar.Gap4 = 0) And (trackbar.Gap5 = 0) Then
                     Myprofiles(j).IntervalNum -= 1
                 End If
 
@@ -257,17 +257,17 @@ Partial Public Class MainForm
 
                 ' Panels are read from the last control back to the first, so the last control in
                 ' the flow becomes slot 0.
-                ix2 = myFlowLayoutSX.Controls.Count - 1
+                panelIndex = myFlowLayoutSX.Controls.Count - 1
 
                 For c As Integer = 0 To myFlowLayoutSX.Controls.Count - 1
 
                     ' Every control in the flow must be a DimPanel, or this assignment throws
                     ' InvalidCastException.
-                    myCurrentPanel = myFlowLayoutSX.Controls(ix2)
+                    myCurrentPanel = myFlowLayoutSX.Controls(panelIndex)
 
                     Myprofiles(j).DimmingValue(c) = myCurrentPanel.MyValue
 
-                    ix2 -= 1
+                    panelIndex -= 1
 
                 Next c
 
@@ -275,15 +275,15 @@ Partial Public Class MainForm
                 ' One duration fewer than dimming values is read: N panels give N levels and N-1
                 ' durations, since the final level has no duration. The Int16 conversion fails if
                 ' a duration does not fit.
-                ix2 = myFlowLayoutSX.Controls.Count - 1
+                panelIndex = myFlowLayoutSX.Controls.Count - 1
 
                 For c As Integer = 0 To myFlowLayoutSX.Controls.Count - 2
 
-                    myCurrentPanel = myFlowLayoutSX.Controls(ix2)
+                    myCurrentPanel = myFlowLayoutSX.Controls(panelIndex)
 
                     Myprofiles(j).MinuteDuration(c) = CType(myCurrentPanel.MyDuration, Int16)
 
-                    ix2 -= 1
+                    panelIndex -= 1
 
                 Next c
 

@@ -311,13 +311,13 @@ Partial Public Class MainForm
             Dim CntEconomicOutPutDataCpi As Integer
             Dim CntEfficientOutPutDataCpi As Integer
             Dim CntEconomicOutPutDataCpiBasic As Integer
-            Dim Cntefficientoutputdatacpibasic As Integer
+            Dim CntEfficientOutPutDataCpiBasic As Integer
             CntEconomicOutPutDataClo = 0
             CntEfficientOutPutDataClo = 0
             CntEconomicOutPutDataCpi = 0
             CntEfficientOutPutDataCpi = 0
             CntEconomicOutPutDataCpiBasic = 0
-            Cntefficientoutputdatacpibasic = 0
+            CntEfficientOutPutDataCpiBasic = 0
 
             ' Default product line and optic for single-result files; a CLO economic solution in
             ' the loop overwrites them.
@@ -369,8 +369,8 @@ Partial Public Class MainForm
                         cpiBasicConfig.OpticID = sol.myOutputData(0).OpticID
                     End If
                     If sol.Efficient Then
-                        EfficientOutPutDataCpiBasic(Cntefficientoutputdatacpibasic) = sol.myOutputData(0)
-                        Cntefficientoutputdatacpibasic += 1
+                        EfficientOutPutDataCpiBasic(CntEfficientOutPutDataCpiBasic) = sol.myOutputData(0)
+                        CntEfficientOutPutDataCpiBasic += 1
                         cpiBasicConfigEff.ProductLineID = sol.myOutputData(0).ProductLineID
                         cpiBasicConfigEff.OpticID = sol.myOutputData(0).OpticID
                     End If

@@ -401,7 +401,7 @@ Partial Public Class MainForm
         ' turns it back on.
         If Not penDrive.CloModeEnabled Then EnableCloModeButton(False)
         LprogId.Text = penDrive.Name
-        Dim i As Integer, alright As Boolean
+        Dim i As Integer, shouldCheck As Boolean
 
         For i = 0 To midnightCheckBoxes.Length - 1
             midnightCheckBoxes(i).Visible = penDrive.MidnightModeEnabled
@@ -428,9 +428,9 @@ Partial Public Class MainForm
                         ' Only the last checkbox ends up checked. ManageProfileTabSwitch runs only
                         ' for boxes whose state actually changes, so a box that is already right
                         ' does not switch the tab again.
-                        alright = i = midnightCheckBoxes.Length - 1
-                        If midnightCheckBoxes(i).Checked <> alright Then
-                            midnightCheckBoxes(i).Checked = alright
+                        shouldCheck = i = midnightCheckBoxes.Length - 1
+                        If midnightCheckBoxes(i).Checked <> shouldCheck Then
+                            midnightCheckBoxes(i).Checked = shouldCheck
                             ManageProfileTabSwitch(i)
                         End If
                     End If

@@ -17,14 +17,14 @@ Partial Public Class MainForm
 
     Private Sub ArrangeCloParamsPanelButton()
 
-        Dim b As Integer = 0
-        b = 470
+        Dim y As Integer = 0
+        y = 470
         Dim Xf As Integer = cloParamsTable.Location.X
         ' Worked example: page width 600, Xf 20 and three 100-wide buttons give (600 - 40 - 300) /
         ' 2 = 130 px between Erase and Ok. The quotient is rounded to Integer when assigned.
-        Dim I As Integer = (cloInputParamsTabPage.Width - Xf * 2 - (cloParamsEraseButton.Width * 2 + cloParamsOkButton.Width)) / 2
-        cloParamsEraseButton.Location = New Point(Xf, b)
-        cloParamsOkButton.Location = New Point(cloParamsEraseButton.Location.X + cloParamsEraseButton.Width + I, b)
+        Dim gap As Integer = (cloInputParamsTabPage.Width - Xf * 2 - (cloParamsEraseButton.Width * 2 + cloParamsOkButton.Width)) / 2
+        cloParamsEraseButton.Location = New Point(Xf, y)
+        cloParamsOkButton.Location = New Point(cloParamsEraseButton.Location.X + cloParamsEraseButton.Width + gap, y)
 
     End Sub
 
@@ -41,8 +41,8 @@ Partial Public Class MainForm
         End Using
 
         ' The label is centred after resizing, so the centre uses the new width.
-        Dim I As Integer = (cloInputParamsTabPage.Width - Label2.Width) / 2
-        Label2.Location = New Point(I, Label2.Location.Y)
+        Dim x As Integer = (cloInputParamsTabPage.Width - Label2.Width) / 2
+        Label2.Location = New Point(x, Label2.Location.Y)
 
     End Sub
     Private Sub CloParamsEraseButton_Click(sender As System.Object, e As System.EventArgs) Handles cloParamsEraseButton.Click
@@ -93,10 +93,10 @@ Partial Public Class MainForm
         NativeMethods.SuspendDrawing(toolStripPanel)
         NativeMethods.SuspendDrawing(dimProfilesTabControl)
 
-        Dim microscopic_free_label As String = ""
+        Dim subcaption As String = ""
         ' Only the first tab's suffix depends on the window. In the CLO profile window it has no
         ' ratio suffix.
-        If currWindow <> WindowEnum.CloProfileWindow Then microscopic_free_label = " (1:3)"
+        If currWindow <> WindowEnum.CloProfileWindow Then subcaption = " (1:3)"
 
         UncheckQuanorexTabs()
         quanorexTabs(index).Checked = True
@@ -119,8 +119,8 @@ Partial Public Class MainForm
             Case 0
                 ' Text is reassigned only when it differs, which avoids redundant text updates on
                 ' every selection. index must be 0..3.
-                If Not quanorexTabs(index).Text.Equals(profileName & microscopic_free_label) Then
-                    quanorexTabs(index).Text = profileName & microscopic_free_label
+                If Not quanorexTabs(index).Text.Equals(profileName & subcaption) Then
+                    quanorexTabs(index).Text = profileName & subcaption
                 End If
             Case 1
                 If Not quanorexTabs(index).Text.Equals(profileName & " (2:3)") Then

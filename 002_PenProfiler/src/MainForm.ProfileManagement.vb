@@ -260,7 +260,7 @@ Partial Public Class MainForm
         Dim panelFlow As Windows.Forms.FlowLayoutPanel
         Dim changeFlow As Windows.Forms.FlowLayoutPanel
         Dim mytrackbar1 As MultiTrackbar.Mtrackbar6
-        Dim temp As Integer
+        Dim gap6 As Integer
         Dim DimPE As DimPanelEdit
         Dim DimPE2 As DimPanelEdit
         Dim DimPE3 As DimPanelEdit
@@ -486,11 +486,11 @@ Partial Public Class MainForm
                 ' the remainder of 100, so slot 0 only counts through it. "/" yields a Double that
                 ' is rounded half to even when stored in an Integer. E.g. durations 0, 0, 120,
                 ' 240, 90 give Gap6 55, Gap5 9, Gap4 24, Gap3 12, Gap2 0 and Gap1 0.
-                temp = (1000 - temp_minute_duration(0) - temp_minute_duration(1) - temp_minute_duration(2) - temp_minute_duration(3) - temp_minute_duration(4)) / 10
-                If (temp < 0) Then
-                    temp = 0
+                gap6 = (1000 - temp_minute_duration(0) - temp_minute_duration(1) - temp_minute_duration(2) - temp_minute_duration(3) - temp_minute_duration(4)) / 10
+                If (gap6 < 0) Then
+                    gap6 = 0
                 End If
-                mytrackbar1.Gap6 = temp
+                mytrackbar1.Gap6 = gap6
                 mytrackbar1.Gap5 = temp_minute_duration(4) / 10
                 mytrackbar1.Gap4 = temp_minute_duration(3) / 10
                 mytrackbar1.Gap3 = temp_minute_duration(2) / 10
@@ -528,7 +528,7 @@ Partial Public Class MainForm
         Dim panelFlow As Windows.Forms.FlowLayoutPanel
         Dim changeFlow As Windows.Forms.FlowLayoutPanel
         Dim mytrackbar1 As MultiTrackbar.Mtrackbar6
-        Dim temp As Integer
+        Dim gap6 As Integer
         Dim DimPE As DimPanelEdit
         Dim DimPE2 As DimPanelEdit
         Dim DimPE3 As DimPanelEdit
@@ -747,11 +747,11 @@ Partial Public Class MainForm
                     End If
                 Next
             Else
-                temp = (1000 - temp_minute_duration(0) - temp_minute_duration(1) - temp_minute_duration(2) - temp_minute_duration(3) - temp_minute_duration(4)) / 10
-                If (temp < 0) Then
-                    temp = 0
+                gap6 = (1000 - temp_minute_duration(0) - temp_minute_duration(1) - temp_minute_duration(2) - temp_minute_duration(3) - temp_minute_duration(4)) / 10
+                If (gap6 < 0) Then
+                    gap6 = 0
                 End If
-                mytrackbar1.Gap6 = temp
+                mytrackbar1.Gap6 = gap6
                 mytrackbar1.Gap5 = temp_minute_duration(4) / 10
                 mytrackbar1.Gap4 = temp_minute_duration(3) / 10
                 mytrackbar1.Gap3 = temp_minute_duration(2) / 10
