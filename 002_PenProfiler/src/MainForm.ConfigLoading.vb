@@ -125,10 +125,10 @@ Partial Public Class MainForm
 
             ' Item 0 must be an OptmizerSaveConfigRequest. Only UnmatchedDbVersionException is
             ' handled here, so a wrong type or any other failure propagates to the caller.
-            Dim cloSaveData As OptmizerSaveConfigRequest = dummy(0)
-            InputParam = cloSaveData.OptmizerInput
-            Solution = cloSaveData.Solution
-            TipoSave = cloSaveData.TipoSave
+            Dim saveRequest As OptmizerSaveConfigRequest = dummy(0)
+            InputParam = saveRequest.OptmizerInput
+            Solution = saveRequest.Solution
+            TipoSave = saveRequest.TipoSave
             cloConfig = New CloConfiguration(Me.InputParam.dbVersion)
             cpiConfig = New CloConfiguration(Me.InputParam.dbVersion)
             cpiBasicConfig = New CloConfiguration(Me.InputParam.dbVersion)
@@ -136,25 +136,25 @@ Partial Public Class MainForm
             cpiConfigEff = New CloConfiguration(Me.InputParam.dbVersion)
             cpiBasicConfigEff = New CloConfiguration(Me.InputParam.dbVersion)
 
-            If cloSaveData.Solution Is Nothing Then
+            If saveRequest.Solution Is Nothing Then
                 configName.RestoreBckConfig()
                 MessageBox.Show(StrInvalidFileFromFileDlg(CurrentLanguage), StrError(CurrentLanguage), MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             Else
-                If cloSaveData.Solution.Length = 0 Then
+                If saveRequest.Solution.Length = 0 Then
                     configName.RestoreBckConfig()
                     MessageBox.Show(StrInvalidFileFromFileDlg(CurrentLanguage), StrError(CurrentLanguage), MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 Else
                     ' Only TipoSave 0 requires a first solution with output data, because that
                     ' case reads Solution(0).myOutputData(0) before the loop.
-                    If cloSaveData.TipoSave = 0 Then
-                        If cloSaveData.Solution(0).myOutputData Is Nothing Then
+                    If saveRequest.TipoSave = 0 Then
+                        If saveRequest.Solution(0).myOutputData Is Nothing Then
                             configName.RestoreBckConfig()
                             MessageBox.Show(StrInvalidFileFromFileDlg(CurrentLanguage), StrError(CurrentLanguage), MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         Else
-                            If cloSaveData.Solution(0).myOutputData.Length = 0 Then
+                            If saveRequest.Solution(0).myOutputData.Length = 0 Then
                                 configName.RestoreBckConfig()
                                 MessageBox.Show(StrInvalidFileFromFileDlg(CurrentLanguage), StrError(CurrentLanguage), MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Exit Sub
@@ -167,8 +167,8 @@ Partial Public Class MainForm
             ' Each line's text must read "code-name" with a numeric code. Only the first two
             ' pieces are used, so "12-Road-A" gives key 12 and name "Road". A line with no hyphen
             ' fails on Lines(1).
-            For i As Integer = 0 To cloSaveData.OptmizerInput.Lines.Length - 1
-                Dim line = cloSaveData.OptmizerInput.Lines(i).ToString()
+            For i As Integer = 0 To saveRequest.OptmizerInput.Lines.Length - 1
+                Dim line = saveRequest.OptmizerInput.Lines(i).ToString()
                 Lines = line.Split("-")
                 Dim nameLine As String = Lines(1)
                 Dim codeLine As Integer = Convert.ToInt32(Lines(0))
@@ -180,105 +180,105 @@ Partial Public Class MainForm
             ' Economic False.
             cloConfig.CPI = False
             cloConfig.Economic = True
-            cloConfig.ProductCode = cloSaveData.OptmizerInput.ProductCode
-            cloConfig.ProjectName = cloSaveData.OptmizerInput.ProjectName
-            cloConfig.TAmb = cloSaveData.OptmizerInput.TAmb
-            cloConfig.TColor = cloSaveData.OptmizerInput.TColor
-            cloConfig.YearMax = cloSaveData.OptmizerInput.YearMax
-            cloConfig.Dimmeration = cloSaveData.OptmizerInput.Dimmeration
+            cloConfig.ProductCode = saveRequest.OptmizerInput.ProductCode
+            cloConfig.ProjectName = saveRequest.OptmizerInput.ProjectName
+            cloConfig.TAmb = saveRequest.OptmizerInput.TAmb
+            cloConfig.TColor = saveRequest.OptmizerInput.TColor
+            cloConfig.YearMax = saveRequest.OptmizerInput.YearMax
+            cloConfig.Dimmeration = saveRequest.OptmizerInput.Dimmeration
             ' The input's Enec field holds a voltage. The configurations store only whether it
             ' reaches the threshold, while the raw value goes to the panel's Voltage below.
-            cloConfig.Enec = CheckifENEC(cloSaveData.OptmizerInput.Enec)
-            cloConfig.Evvanix = cloSaveData.OptmizerInput.Evvanix
-            cloConfig.EvvanixProductCode = cloSaveData.OptmizerInput.EvvanixProductCode
-            cloConfig.Flux = cloSaveData.OptmizerInput.Flux
-            cloConfig.HDay = cloSaveData.OptmizerInput.HDay
-            cloConfig.LedLifeTime = cloSaveData.OptmizerInput.LedLifeTime
-            cloConfig.LMF = cloSaveData.OptmizerInput.LMF
+            cloConfig.Enec = CheckifENEC(saveRequest.OptmizerInput.Enec)
+            cloConfig.Evvanix = saveRequest.OptmizerInput.Evvanix
+            cloConfig.EvvanixProductCode = saveRequest.OptmizerInput.EvvanixProductCode
+            cloConfig.Flux = saveRequest.OptmizerInput.Flux
+            cloConfig.HDay = saveRequest.OptmizerInput.HDay
+            cloConfig.LedLifeTime = saveRequest.OptmizerInput.LedLifeTime
+            cloConfig.LMF = saveRequest.OptmizerInput.LMF
             cpiConfig.CPI = True
             cpiConfig.Economic = True
-            cpiConfig.ProductCode = cloSaveData.OptmizerInput.ProductCode
-            cpiConfig.ProjectName = cloSaveData.OptmizerInput.ProjectName
-            cpiConfig.TAmb = cloSaveData.OptmizerInput.TAmb
-            cpiConfig.TColor = cloSaveData.OptmizerInput.TColor
-            cpiConfig.YearMax = cloSaveData.OptmizerInput.YearMax
-            cpiConfig.Dimmeration = cloSaveData.OptmizerInput.Dimmeration
-            cpiConfig.Enec = CheckifENEC(cloSaveData.OptmizerInput.Enec)
-            cpiConfig.Evvanix = cloSaveData.OptmizerInput.Evvanix
-            cpiConfig.EvvanixProductCode = cloSaveData.OptmizerInput.EvvanixProductCode
-            cpiConfig.Flux = cloSaveData.OptmizerInput.Flux
-            cpiConfig.HDay = cloSaveData.OptmizerInput.HDay
-            cpiConfig.LedLifeTime = cloSaveData.OptmizerInput.LedLifeTime
-            cpiConfig.LMF = cloSaveData.OptmizerInput.LMF
+            cpiConfig.ProductCode = saveRequest.OptmizerInput.ProductCode
+            cpiConfig.ProjectName = saveRequest.OptmizerInput.ProjectName
+            cpiConfig.TAmb = saveRequest.OptmizerInput.TAmb
+            cpiConfig.TColor = saveRequest.OptmizerInput.TColor
+            cpiConfig.YearMax = saveRequest.OptmizerInput.YearMax
+            cpiConfig.Dimmeration = saveRequest.OptmizerInput.Dimmeration
+            cpiConfig.Enec = CheckifENEC(saveRequest.OptmizerInput.Enec)
+            cpiConfig.Evvanix = saveRequest.OptmizerInput.Evvanix
+            cpiConfig.EvvanixProductCode = saveRequest.OptmizerInput.EvvanixProductCode
+            cpiConfig.Flux = saveRequest.OptmizerInput.Flux
+            cpiConfig.HDay = saveRequest.OptmizerInput.HDay
+            cpiConfig.LedLifeTime = saveRequest.OptmizerInput.LedLifeTime
+            cpiConfig.LMF = saveRequest.OptmizerInput.LMF
             cpiBasicConfig.CPI = True
             cpiBasicConfig.Economic = True
-            cpiBasicConfig.ProductCode = cloSaveData.OptmizerInput.ProductCode
-            cpiBasicConfig.ProjectName = cloSaveData.OptmizerInput.ProjectName
-            cpiBasicConfig.TAmb = cloSaveData.OptmizerInput.TAmb
-            cpiBasicConfig.TColor = cloSaveData.OptmizerInput.TColor
-            cpiBasicConfig.YearMax = cloSaveData.OptmizerInput.YearMax
-            cpiBasicConfig.Dimmeration = cloSaveData.OptmizerInput.Dimmeration
-            cpiBasicConfig.Enec = CheckifENEC(cloSaveData.OptmizerInput.Enec)
-            cpiBasicConfig.Evvanix = cloSaveData.OptmizerInput.Evvanix
-            cpiBasicConfig.EvvanixProductCode = cloSaveData.OptmizerInput.EvvanixProductCode
-            cpiBasicConfig.Flux = cloSaveData.OptmizerInput.Flux
-            cpiBasicConfig.HDay = cloSaveData.OptmizerInput.HDay
-            cpiBasicConfig.LedLifeTime = cloSaveData.OptmizerInput.LedLifeTime
-            cpiBasicConfig.LMF = cloSaveData.OptmizerInput.LMF
+            cpiBasicConfig.ProductCode = saveRequest.OptmizerInput.ProductCode
+            cpiBasicConfig.ProjectName = saveRequest.OptmizerInput.ProjectName
+            cpiBasicConfig.TAmb = saveRequest.OptmizerInput.TAmb
+            cpiBasicConfig.TColor = saveRequest.OptmizerInput.TColor
+            cpiBasicConfig.YearMax = saveRequest.OptmizerInput.YearMax
+            cpiBasicConfig.Dimmeration = saveRequest.OptmizerInput.Dimmeration
+            cpiBasicConfig.Enec = CheckifENEC(saveRequest.OptmizerInput.Enec)
+            cpiBasicConfig.Evvanix = saveRequest.OptmizerInput.Evvanix
+            cpiBasicConfig.EvvanixProductCode = saveRequest.OptmizerInput.EvvanixProductCode
+            cpiBasicConfig.Flux = saveRequest.OptmizerInput.Flux
+            cpiBasicConfig.HDay = saveRequest.OptmizerInput.HDay
+            cpiBasicConfig.LedLifeTime = saveRequest.OptmizerInput.LedLifeTime
+            cpiBasicConfig.LMF = saveRequest.OptmizerInput.LMF
             cloConfigEff.CPI = False
             cloConfigEff.Economic = False
-            cloConfigEff.ProductCode = cloSaveData.OptmizerInput.ProductCode
-            cloConfigEff.ProjectName = cloSaveData.OptmizerInput.ProjectName
-            cloConfigEff.TAmb = cloSaveData.OptmizerInput.TAmb
-            cloConfigEff.TColor = cloSaveData.OptmizerInput.TColor
-            cloConfigEff.YearMax = cloSaveData.OptmizerInput.YearMax
-            cloConfigEff.Dimmeration = cloSaveData.OptmizerInput.Dimmeration
-            cloConfigEff.Enec = CheckifENEC(cloSaveData.OptmizerInput.Enec)
-            cloConfigEff.Evvanix = cloSaveData.OptmizerInput.Evvanix
-            cloConfigEff.EvvanixProductCode = cloSaveData.OptmizerInput.EvvanixProductCode
-            cloConfigEff.Flux = cloSaveData.OptmizerInput.Flux
-            cloConfigEff.HDay = cloSaveData.OptmizerInput.HDay
-            cloConfigEff.LedLifeTime = cloSaveData.OptmizerInput.LedLifeTime
-            cloConfigEff.LMF = cloSaveData.OptmizerInput.LMF
+            cloConfigEff.ProductCode = saveRequest.OptmizerInput.ProductCode
+            cloConfigEff.ProjectName = saveRequest.OptmizerInput.ProjectName
+            cloConfigEff.TAmb = saveRequest.OptmizerInput.TAmb
+            cloConfigEff.TColor = saveRequest.OptmizerInput.TColor
+            cloConfigEff.YearMax = saveRequest.OptmizerInput.YearMax
+            cloConfigEff.Dimmeration = saveRequest.OptmizerInput.Dimmeration
+            cloConfigEff.Enec = CheckifENEC(saveRequest.OptmizerInput.Enec)
+            cloConfigEff.Evvanix = saveRequest.OptmizerInput.Evvanix
+            cloConfigEff.EvvanixProductCode = saveRequest.OptmizerInput.EvvanixProductCode
+            cloConfigEff.Flux = saveRequest.OptmizerInput.Flux
+            cloConfigEff.HDay = saveRequest.OptmizerInput.HDay
+            cloConfigEff.LedLifeTime = saveRequest.OptmizerInput.LedLifeTime
+            cloConfigEff.LMF = saveRequest.OptmizerInput.LMF
             cpiConfigEff.CPI = True
             cpiConfigEff.Economic = False
-            cpiConfigEff.ProductCode = cloSaveData.OptmizerInput.ProductCode
-            cpiConfigEff.ProjectName = cloSaveData.OptmizerInput.ProjectName
-            cpiConfigEff.TAmb = cloSaveData.OptmizerInput.TAmb
-            cpiConfigEff.TColor = cloSaveData.OptmizerInput.TColor
-            cpiConfigEff.YearMax = cloSaveData.OptmizerInput.YearMax
-            cpiConfigEff.Dimmeration = cloSaveData.OptmizerInput.Dimmeration
-            cpiConfigEff.Enec = CheckifENEC(cloSaveData.OptmizerInput.Enec)
-            cpiConfigEff.Evvanix = cloSaveData.OptmizerInput.Evvanix
-            cpiConfigEff.EvvanixProductCode = cloSaveData.OptmizerInput.EvvanixProductCode
-            cpiConfigEff.Flux = cloSaveData.OptmizerInput.Flux
-            cpiConfigEff.HDay = cloSaveData.OptmizerInput.HDay
-            cpiConfigEff.LedLifeTime = cloSaveData.OptmizerInput.LedLifeTime
-            cpiConfigEff.LMF = cloSaveData.OptmizerInput.LMF
+            cpiConfigEff.ProductCode = saveRequest.OptmizerInput.ProductCode
+            cpiConfigEff.ProjectName = saveRequest.OptmizerInput.ProjectName
+            cpiConfigEff.TAmb = saveRequest.OptmizerInput.TAmb
+            cpiConfigEff.TColor = saveRequest.OptmizerInput.TColor
+            cpiConfigEff.YearMax = saveRequest.OptmizerInput.YearMax
+            cpiConfigEff.Dimmeration = saveRequest.OptmizerInput.Dimmeration
+            cpiConfigEff.Enec = CheckifENEC(saveRequest.OptmizerInput.Enec)
+            cpiConfigEff.Evvanix = saveRequest.OptmizerInput.Evvanix
+            cpiConfigEff.EvvanixProductCode = saveRequest.OptmizerInput.EvvanixProductCode
+            cpiConfigEff.Flux = saveRequest.OptmizerInput.Flux
+            cpiConfigEff.HDay = saveRequest.OptmizerInput.HDay
+            cpiConfigEff.LedLifeTime = saveRequest.OptmizerInput.LedLifeTime
+            cpiConfigEff.LMF = saveRequest.OptmizerInput.LMF
             cpiBasicConfigEff.CPI = True
             cpiBasicConfigEff.Economic = False
-            cpiBasicConfigEff.ProductCode = cloSaveData.OptmizerInput.ProductCode
-            cpiBasicConfigEff.ProjectName = cloSaveData.OptmizerInput.ProjectName
-            cpiBasicConfigEff.TAmb = cloSaveData.OptmizerInput.TAmb
-            cpiBasicConfigEff.TColor = cloSaveData.OptmizerInput.TColor
-            cpiBasicConfigEff.YearMax = cloSaveData.OptmizerInput.YearMax
-            cpiBasicConfigEff.Dimmeration = cloSaveData.OptmizerInput.Dimmeration
-            cpiBasicConfigEff.Enec = CheckifENEC(cloSaveData.OptmizerInput.Enec)
-            cpiBasicConfigEff.Evvanix = cloSaveData.OptmizerInput.Evvanix
-            cpiBasicConfigEff.EvvanixProductCode = cloSaveData.OptmizerInput.EvvanixProductCode
-            cpiBasicConfigEff.Flux = cloSaveData.OptmizerInput.Flux
-            cpiBasicConfigEff.HDay = cloSaveData.OptmizerInput.HDay
-            cpiBasicConfigEff.LedLifeTime = cloSaveData.OptmizerInput.LedLifeTime
-            cpiBasicConfigEff.LMF = cloSaveData.OptmizerInput.LMF
+            cpiBasicConfigEff.ProductCode = saveRequest.OptmizerInput.ProductCode
+            cpiBasicConfigEff.ProjectName = saveRequest.OptmizerInput.ProjectName
+            cpiBasicConfigEff.TAmb = saveRequest.OptmizerInput.TAmb
+            cpiBasicConfigEff.TColor = saveRequest.OptmizerInput.TColor
+            cpiBasicConfigEff.YearMax = saveRequest.OptmizerInput.YearMax
+            cpiBasicConfigEff.Dimmeration = saveRequest.OptmizerInput.Dimmeration
+            cpiBasicConfigEff.Enec = CheckifENEC(saveRequest.OptmizerInput.Enec)
+            cpiBasicConfigEff.Evvanix = saveRequest.OptmizerInput.Evvanix
+            cpiBasicConfigEff.EvvanixProductCode = saveRequest.OptmizerInput.EvvanixProductCode
+            cpiBasicConfigEff.Flux = saveRequest.OptmizerInput.Flux
+            cpiBasicConfigEff.HDay = saveRequest.OptmizerInput.HDay
+            cpiBasicConfigEff.LedLifeTime = saveRequest.OptmizerInput.LedLifeTime
+            cpiBasicConfigEff.LMF = saveRequest.OptmizerInput.LMF
 
-            cloParamsTable.MF_Anni = cloSaveData.OptmizerInput.MF_Anni
-            cloParamsTable.LMF = CSng(cloSaveData.OptmizerInput.LMF)
-            cloParamsTable.KCO2 = CSng(cloSaveData.OptmizerInput.c02Constant)
+            cloParamsTable.MF_Anni = saveRequest.OptmizerInput.MF_Anni
+            cloParamsTable.LMF = CSng(saveRequest.OptmizerInput.LMF)
+            cloParamsTable.KCO2 = CSng(saveRequest.OptmizerInput.c02Constant)
             ' Receives the raw voltage, not the boolean from CheckifENEC.
-            cloParamsTable.Voltage = cloSaveData.OptmizerInput.Enec
+            cloParamsTable.Voltage = saveRequest.OptmizerInput.Enec
 
             Dim DimVetOut As Integer
-            If cloSaveData.TipoSave = 0 Then
+            If saveRequest.TipoSave = 0 Then
                 DimVetOut = 0
             Else
                 Try
@@ -286,7 +286,7 @@ Partial Public Class MainForm
                     ' nearest whole number, with halves going to even. Six solutions make one full
                     ' set: three calculation types times economic and efficient. So 12 solutions
                     ' give 12 / 6 - 1 = 1, an upper bound of 1 and two slots per group.
-                    DimVetOut = cloSaveData.Solution.Length / 6 - 1
+                    DimVetOut = saveRequest.Solution.Length / 6 - 1
                 Catch ex As Exception
                     DimVetOut = 0
                 End Try
@@ -321,14 +321,14 @@ Partial Public Class MainForm
 
             ' Default product line and optic for single-result files; a CLO economic solution in
             ' the loop overwrites them.
-            If cloSaveData.TipoSave = 0 Then
-                cloConfig.ProductLineID = cloSaveData.Solution(0).myOutputData(0).ProductLineID
-                cloConfig.OpticID = cloSaveData.Solution(0).myOutputData(0).OpticID
+            If saveRequest.TipoSave = 0 Then
+                cloConfig.ProductLineID = saveRequest.Solution(0).myOutputData(0).ProductLineID
+                cloConfig.OpticID = saveRequest.Solution(0).myOutputData(0).OpticID
             End If
             ' Only the first output entry of each solution is used, so every matching solution
             ' must carry at least one. Solutions whose TypeCalculation matches none of the three
             ' strings are skipped.
-            For Each sol As OptmizerSolution In cloSaveData.Solution
+            For Each sol As OptmizerSolution In saveRequest.Solution
                 If sol.TypeCalculation = "CLO" Then
                     If sol.Economic Then
                         EconomicOutPutDataClo(CntEconomicOutPutDataClo) = sol.myOutputData(0)
@@ -385,7 +385,7 @@ Partial Public Class MainForm
             ' ComposeSunFiles runs only after both the profile and the map point are set. They are
             ' read from the items that follow the request, in the order the save writes them; the
             ' place is stored with its signs inverted.
-            If cloSaveData.OptmizerInput.Dimmeration Then
+            If saveRequest.OptmizerInput.Dimmeration Then
                 Myprofiles(0) = dummy(1)
                 MyMappoint = dummy(2)
                 InvertiCoordinateMAC(True)
