@@ -1399,7 +1399,7 @@ Public Class CloParametersPanel
 
     End Sub
 
-    Private Sub yearMaxHelpLabel_Move(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles yearMaxHelpLabel.MouseEnter
+    Private Sub yearMaxHelpLabel_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles yearMaxHelpLabel.MouseEnter
         Dim ctrl As Control = CType(sender, Control)
 
         ToolTip1.SetToolTip(ctrl, LanguageStrings.StrYearMaxToolTip(LanguageStrings.CurrentLanguage))
@@ -1407,14 +1407,14 @@ Public Class CloParametersPanel
     End Sub
 
 
-    Private Sub tColorHelpLabel_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles tColorHelpLabel.MouseEnter
+    Private Sub tColorHelpLabel_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles tColorHelpLabel.MouseEnter
         Dim ctrl As Control = CType(sender, Control)
 
         ToolTip1.SetToolTip(ctrl, LanguageStrings.StrTColorToolTip(LanguageStrings.CurrentLanguage))
 
     End Sub
 
-    Private Sub productLineHelpLabel_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles productLineHelpLabel.MouseEnter
+    Private Sub productLineHelpLabel_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles productLineHelpLabel.MouseEnter
         Dim ctrl As Control = CType(sender, Control)
 
         ToolTip1.SetToolTip(ctrl, LanguageStrings.StrProductLineToolTip(LanguageStrings.CurrentLanguage))
@@ -1425,37 +1425,37 @@ Public Class CloParametersPanel
 
     End Sub
 
-    Private Sub productCodeHelpLabel_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles productCodeHelpLabel.MouseEnter
+    Private Sub productCodeHelpLabel_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles productCodeHelpLabel.MouseEnter
         Dim ctrl As Control = CType(sender, Control)
 
         ToolTip1.SetToolTip(ctrl, LanguageStrings.StrProductCodeToolTip(LanguageStrings.CurrentLanguage))
     End Sub
 
-    Private Sub voltageHelpLabel_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles voltageHelpLabel.MouseEnter
+    Private Sub voltageHelpLabel_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles voltageHelpLabel.MouseEnter
         Dim ctrl As Control = CType(sender, Control)
 
         ToolTip1.SetToolTip(ctrl, LanguageStrings.StrVoltageToolTip(LanguageStrings.CurrentLanguage))
     End Sub
 
-    Private Sub hDayHelpLabel_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles hDayHelpLabel.MouseEnter
+    Private Sub hDayHelpLabel_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles hDayHelpLabel.MouseEnter
         Dim ctrl As Control = CType(sender, Control)
 
         ToolTip1.SetToolTip(ctrl, LanguageStrings.StrHDayToolTip(LanguageStrings.CurrentLanguage))
     End Sub
 
-    Private Sub fluxHelpLabel_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles fluxHelpLabel.MouseEnter
+    Private Sub fluxHelpLabel_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles fluxHelpLabel.MouseEnter
         Dim ctrl As Control = CType(sender, Control)
 
         ToolTip1.SetToolTip(ctrl, LanguageStrings.StrFluxToolTip(LanguageStrings.CurrentLanguage))
     End Sub
 
-    Private Sub tAmbHelpLabel_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles tAmbHelpLabel.MouseEnter
+    Private Sub tAmbHelpLabel_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles tAmbHelpLabel.MouseEnter
         Dim ctrl As Control = CType(sender, Control)
 
         ToolTip1.SetToolTip(ctrl, LanguageStrings.StrTAmbToolTip(LanguageStrings.CurrentLanguage))
     End Sub
 
-    Private Sub manFactorHelpLabel_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles manFactorHelpLabel.MouseEnter
+    Private Sub manFactorHelpLabel_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles manFactorHelpLabel.MouseEnter
         Dim ctrl As Control = CType(sender, Control)
 
         ToolTip1.SetToolTip(ctrl, LanguageStrings.StrMaintenanceFactorToolTip(LanguageStrings.CurrentLanguage))
@@ -1468,7 +1468,7 @@ Public Class CloParametersPanel
     ''' A title label's width in text changes where its help "?" belongs, so only the help labels
     ''' are repositioned.
     ''' </summary>
-    Private Sub Label1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tAmbLabel.TextChanged, opticLabel.TextChanged, fluxLabel.TextChanged, hDayLabel.TextChanged, productLineLabel.TextChanged, maintenanceFactorLabel.TextChanged, yearMaxLabel.TextChanged, tColorLabel.TextChanged, projectNameLabel.TextChanged, productCodeLabel.TextChanged, dimmerationLabel.TextChanged, hoursLabel.TextChanged, currPowerLabel.TextChanged, voltageLabel.TextChanged
+    Private Sub TitleLabel_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tAmbLabel.TextChanged, opticLabel.TextChanged, fluxLabel.TextChanged, hDayLabel.TextChanged, productLineLabel.TextChanged, maintenanceFactorLabel.TextChanged, yearMaxLabel.TextChanged, tColorLabel.TextChanged, projectNameLabel.TextChanged, productCodeLabel.TextChanged, dimmerationLabel.TextChanged, hoursLabel.TextChanged, currPowerLabel.TextChanged, voltageLabel.TextChanged
         ArrangeHelpTooltipLabels()
     End Sub
 

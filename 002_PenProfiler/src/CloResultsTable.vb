@@ -438,7 +438,7 @@ Public Class CloResultsTable
         lv.Columns.Item(0).Width = lv.Width - w
     End Sub
 
-    Private Sub UserControl1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub CloResultsTable_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ResizeListView(ListView1)
     End Sub
 End Class

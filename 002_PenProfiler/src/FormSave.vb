@@ -157,7 +157,7 @@ Public Class FormSave
         e.Graphics.DrawRectangle(Drawing.Pens.Black, New Drawing.Rectangle(New Drawing.Point(0), New Drawing.Size(Width - 1, Height - 1)))
     End Sub
 
-    Private Sub FormSave_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Tfilename.TextChanged
+    Private Sub Tfilename_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Tfilename.TextChanged
         Dim invalid As Char() = IO.Path.GetInvalidFileNameChars()
 
         ' MaxLength does not limit text assigned from code, such as through Text. Reassigning Text
