@@ -192,7 +192,7 @@ Public Class CloParametersPanel
     ''' <summary>
     ''' Throws InvalidIdException for an unknown id. Otherwise the list shows only that line's name.
     ''' </summary>
-    Public Sub GetProductLine(ByVal id As UInt16)
+    Public Sub ShowProductLine(ByVal id As UInt16)
         If Me.familyDictionary.FindKeyEntry(id) = -1 Then
             Throw New InvalidIdException
         End If
@@ -463,7 +463,7 @@ Public Class CloParametersPanel
         Me.opticsCTextBox.Text = Me.opticDescriptionDictionary.GetValueFromKey(id)
     End Sub
 
-    Public ReadOnly Property GetOpticId(ByVal id As Byte) As String
+    Public ReadOnly Property OpticDescription(ByVal id As Byte) As String
         Get
             ' Id 0 gives an empty string instead of a lookup.
             If Not id = 0 Then
@@ -474,7 +474,7 @@ Public Class CloParametersPanel
         End Get
     End Property
 
-    Public Property SetOptic() As String
+    Public Property OpticText() As String
         Get
             Return Me.opticsCTextBox.Text
         End Get
@@ -625,7 +625,7 @@ Public Class CloParametersPanel
         End Set
     End Property
 
-    Public Property miLabelLabelTx() As String
+    Public Property MiLabelTxt() As String
         Get
             Return miLabel.Text
         End Get

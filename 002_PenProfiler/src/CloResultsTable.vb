@@ -8,7 +8,7 @@ Public Class CloResultsTable
     ''' button.
     ''' </summary>
     Friend Const PRODUCT_CODE_CONTROL_INDEX As Integer = 1
-    Friend Const REPORT_COTROL_INDEX As Integer = 8
+    Friend Const REPORT_CONTROL_INDEX As Integer = 8
     Friend Const USB_BUTTON_CONTROL_INDEX As Integer = 9
 
     ''' <summary>
@@ -224,7 +224,7 @@ Public Class CloResultsTable
         item.UseItemStyleForSubItems = False
         ' Subitem 7 is the saving column. Its bold font only shows because UseItemStyleForSubItems
         ' was turned off on the line before.
-        item.SubItems(REPORT_COTROL_INDEX - 1).Font = New Font(ListView1.Font, FontStyle.Bold)
+        item.SubItems(REPORT_CONTROL_INDEX - 1).Font = New Font(ListView1.Font, FontStyle.Bold)
         ListView1.Items.Add(item)
 
         ' AutoSize is off and the size is measured from the code text, so the link is only as

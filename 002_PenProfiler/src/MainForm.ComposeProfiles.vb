@@ -506,7 +506,7 @@ nextelement:
         cloParamsTable.HoursLabelTxt = LanguageStrings.StrSelectCloHoursLabel(LanguageStrings.CurrentLanguage)
         cloParamsTable.CurrPowerLabelTxt = LanguageStrings.StrCurrPowerLabel(LanguageStrings.CurrentLanguage)
         cloParamsTable.ProductCodeLabelTxt = LanguageStrings.StrProductCodeLabel(LanguageStrings.CurrentLanguage)
-        cloParamsTable.miLabelLabelTx = cloParamsTable.YearLabelTxtTag
+        cloParamsTable.MiLabelTxt = cloParamsTable.YearLabelTxtTag
 
         ' Ok is enabled only when the parameters pass the check.
         cloParamsOkButton.Enabled = cloParamsTable.CheckParameters()

@@ -2223,7 +2223,7 @@ Partial Class MainForm
         Me.cloParamsTable.Location = New System.Drawing.Point(26, 55)
         Me.cloParamsTable.ManFactorLabelTxt = "Fattore Manutenzione"
         Me.cloParamsTable.MF_Anni = CType(0, Single)
-        Me.cloParamsTable.miLabelLabelTx = "Anni"
+        Me.cloParamsTable.MiLabelTxt = "Anni"
         Me.cloParamsTable.Name = "cloParamsTable"
         Me.cloParamsTable.NoDimmerationTxt = "No"
         Me.cloParamsTable.OpticLabelTxt = "Tipologia di ottica"
@@ -2241,7 +2241,7 @@ Partial Class MainForm
         Me.cloParamsTable.SelectedTamb = 25
         Me.cloParamsTable.SelectedTColor = 0
         Me.cloParamsTable.SelectedYearMax = 0
-        Me.cloParamsTable.SetOptic = "Ore di funzionamento accumulate"
+        Me.cloParamsTable.OpticText = "Ore di funzionamento accumulate"
         Me.cloParamsTable.Size = New System.Drawing.Size(1026, 391)
         Me.cloParamsTable.TabIndex = 40
         Me.cloParamsTable.TAmbLabelTxt = "Temperatura Ambiente"

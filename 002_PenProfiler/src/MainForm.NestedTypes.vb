@@ -194,7 +194,7 @@ Partial Public Class MainForm
                 InputParam.ProductLines = updateManager.WebListLines
                 If InputParam.ProductLines.Length > 0 Then
                     cloParamsTable.SetProductLines(InputParam.ProductLines)
-                    cloParamsTable.GetProductLine(cloConfig.ProductLineID)
+                    cloParamsTable.ShowProductLine(cloConfig.ProductLineID)
                     ' Narrows the lines to the configuration's own line, so productLines ends with
                     ' exactly one entry keyed by ProductLineID.
                     InputParam.ProductLines = cloParamsTable.SelectedProductLine(cloConfig.ProductLineID)
@@ -216,19 +216,19 @@ Partial Public Class MainForm
             ' configuration's OpticID. An empty web optic list gets one entry labelled with the ID
             ' itself, so lookup by ID still resolves.
             If Not InputParam.OpticDesc Is Nothing And Not InputParam.OpticDesc = "" Then
-                cloParamsTable.SetOptic = InputParam.OpticDesc
+                cloParamsTable.OpticText = InputParam.OpticDesc
             ElseIf Not InputParam.OpticID Is Nothing Then
                 Dim cdic = updateManager.WebOptics
                 If (cdic.Count <= 0) Then cdic.Add(cloConfig.OpticID, cloConfig.OpticID.ToString)
                 cloParamsTable.SetOptics(cdic, cdic)
                 ' OpticID is a string here. CByte throws unless it converts to a whole number from
                 ' 0 to 255, and that exception is not an InvalidIdException.
-                cloParamsTable.SetOptic = cloParamsTable.GetOpticId(CByte(InputParam.OpticID))
+                cloParamsTable.OpticText = cloParamsTable.OpticDescription(CByte(InputParam.OpticID))
             Else
                 Dim cdic = updateManager.WebOptics
                 If (cdic.Count <= 0) Then cdic.Add(cloConfig.OpticID, cloConfig.OpticID.ToString)
                 cloParamsTable.SetOptics(cdic, cdic)
-                cloParamsTable.SetOptic = cloParamsTable.GetOpticId(cloConfig.OpticID)
+                cloParamsTable.OpticText = cloParamsTable.OpticDescription(cloConfig.OpticID)
             End If
             ' Colour temperature source, in order: the description, then TColor if above zero,
             ' then the configuration's value. Zero or negative counts as unset.

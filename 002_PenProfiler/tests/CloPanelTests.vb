@@ -35,10 +35,10 @@ Public Class CloPanelTests
     End Sub
 
     <Fact>
-    Public Sub SetOptic_ReadsBackTheOpticText()
+    Public Sub OpticText_ReadsBackWhatIsSet()
         Using panel As New CloParametersPanel()
-            panel.SetOptic = "Asymmetric road"
-            Assert.Equal("Asymmetric road", panel.SetOptic)
+            panel.OpticText = "Asymmetric road"
+            Assert.Equal("Asymmetric road", panel.OpticText)
         End Using
     End Sub
 
