@@ -1056,11 +1056,11 @@ Public Class CloParametersPanel
     ''' the efficient button goes back to x = 211.
     ''' </summary>
     Private Sub EconomicRadioButton_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles economicRadioButton.TextChanged
-        Dim i As Integer
+        Dim efficientX As Integer
 
-        i = Me.economicRadioButton.Width + Me.economicRadioButton.Location.X + 10
-        If i >= Me.efficientRadioButton.Location.X Then
-            Me.efficientRadioButton.Location = New Point(i, Me.efficientRadioButton.Location.Y)
+        efficientX = Me.economicRadioButton.Width + Me.economicRadioButton.Location.X + 10
+        If efficientX >= Me.efficientRadioButton.Location.X Then
+            Me.efficientRadioButton.Location = New Point(efficientX, Me.efficientRadioButton.Location.Y)
         Else
             Me.efficientRadioButton.Location = New Point(211, Me.efficientRadioButton.Location.Y)
         End If

@@ -75,7 +75,7 @@ Public Class FormSave
 
         ' The designer maximum of 1000000 is replaced here with 365 * 24 * 30 - 1 = 262799.
         NumericUpDown1.Maximum = 365 * 24 * 30 - 1
-        Me.t = New ToolTip()
+        Me.fileNameToolTip = New ToolTip()
 
         Me.mode = mode
 
@@ -173,16 +173,16 @@ Public Class FormSave
             Dim j As Integer = 0
             For j = 0 To invalid.Length - 1
                 If Me.Tfilename.Text.Chars(i) = invalid(j) Then
-                    Me.t.SetToolTip(Me.Tfilename, LanguageStrings.StrInvalidFilenamChar(LanguageStrings.CurrentLanguage))
+                    Me.fileNameToolTip.SetToolTip(Me.Tfilename, LanguageStrings.StrInvalidFilenamChar(LanguageStrings.CurrentLanguage))
                     Me.cmdOk.Enabled = False
                     Return
                 End If
             Next
         Next
 
-        Me.t.SetToolTip(Me.Tfilename, "")
+        Me.fileNameToolTip.SetToolTip(Me.Tfilename, "")
         Me.cmdOk.Enabled = True
     End Sub
 
-    Private t As ToolTip
+    Private fileNameToolTip As ToolTip
 End Class

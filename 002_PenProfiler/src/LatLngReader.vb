@@ -51,53 +51,53 @@ Public Class LatLngReader
     Public Function LoadFile(ByVal filename As String, ByVal flowPanel As Control) As Boolean
         Dim sr As StreamReader
         Dim text As String
-        Dim grille As Integer
+        Dim defaultUtc As Integer
 
         Try
             sr = New StreamReader(filename)
             ' The first line must be an integer; it is the UTC value for lines without their own.
-            grille = CInt(sr.ReadLine)
+            defaultUtc = CInt(sr.ReadLine)
 
             flowPanel.SuspendLayout()
             Dim myLatLongItem As LatLongItem
             While sr.Peek <> -1
                 text = sr.ReadLine
                 If text <> "" Then
-                    Dim tempArray As String()
+                    Dim fields As String()
                     ' Each line needs at least three fields: label, latitude, then longitude.
-                    tempArray = Split(text, "</td>")
+                    fields = Split(text, "</td>")
                     myLatLongItem = New LatLongItem
-                    myLatLongItem.MyItem = tempArray(0)
+                    myLatLongItem.MyItem = fields(0)
 
-                    Dim tempArray2 As String()
-                    tempArray2 = Split(tempArray(1), "&deg;")
+                    Dim degreeParts As String()
+                    degreeParts = Split(fields(1), "&deg;")
                     ' Example: "45&deg;30'N" gives degree 45 and seconds 30; without an N the
                     ' degree is negated.
-                    If InStr(tempArray2(1), "N") Then
-                        myLatLongItem.MyLatDegree = CInt(tempArray2(0))
+                    If InStr(degreeParts(1), "N") Then
+                        myLatLongItem.MyLatDegree = CInt(degreeParts(0))
                     Else
-                        myLatLongItem.MyLatDegree = -CInt(tempArray2(0))
+                        myLatLongItem.MyLatDegree = -CInt(degreeParts(0))
                     End If
-                    Dim tempArraySecondes As String()
-                    tempArraySecondes = Split(tempArray2(1), "'")
-                    myLatLongItem.MyLatSeconds = CInt(tempArraySecondes(0))
+                    Dim secondsParts As String()
+                    secondsParts = Split(degreeParts(1), "'")
+                    myLatLongItem.MyLatSeconds = CInt(secondsParts(0))
 
-                    tempArray2 = Split(tempArray(2), "&deg;")
-                    If InStr(tempArray2(1), "E") Then
-                        myLatLongItem.MyLongDegree = CInt(tempArray2(0))
+                    degreeParts = Split(fields(2), "&deg;")
+                    If InStr(degreeParts(1), "E") Then
+                        myLatLongItem.MyLongDegree = CInt(degreeParts(0))
                     Else
-                        myLatLongItem.MyLongDegree = -CInt(tempArray2(0))
+                        myLatLongItem.MyLongDegree = -CInt(degreeParts(0))
                     End If
-                    tempArraySecondes = Split(tempArray2(1), "'")
-                    myLatLongItem.MyLongSeconds = CInt(tempArraySecondes(0))
+                    secondsParts = Split(degreeParts(1), "'")
+                    myLatLongItem.MyLongSeconds = CInt(secondsParts(0))
                     Dim posutc As Integer
                     ' The tag is 9 characters long, so "</TO_UTC>5" gives MyUTC -5; any other text
                     ' after it makes CInt throw.
-                    posutc = InStr(tempArraySecondes(1), "</TO_UTC>")
+                    posutc = InStr(secondsParts(1), "</TO_UTC>")
                     If posutc <> 0 Then
-                        myLatLongItem.MyUTC = -CInt(Mid(tempArraySecondes(1), posutc + 9))
+                        myLatLongItem.MyUTC = -CInt(Mid(secondsParts(1), posutc + 9))
                     Else
-                        myLatLongItem.MyUTC = -grille
+                        myLatLongItem.MyUTC = -defaultUtc
                     End If
                     AddHandler myLatLongItem.MyClick, AddressOf Clicked
                     flowPanel.Controls.Add(myLatLongItem)
