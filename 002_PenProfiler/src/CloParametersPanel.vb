@@ -1095,7 +1095,6 @@ Public Class CloParametersPanel
         Dim tagWidth As Integer
         Dim titleWidth As Integer
         Dim lmfWidth As Integer
-        Dim lmfWidth2 As Integer
         Dim lastActiveLabelIndex As Integer
         Dim y As Integer
         Dim fntCtrl As Font
@@ -1249,8 +1248,6 @@ Public Class CloParametersPanel
         Me.voltaLabel.Size = New Size(lmfWidth, Me.voltageCTextBox.Height)
 
 
-        Dim space1 = controlArray(0).Width - Me.lmfCTextBox.Width - lmfLabel.Width - Me.miCTextBox.Width - miLabel.Width - Me.co2CTextBox.Width
-
         ' Rows 9 and 10 have no entry in controlArray. Their text boxes are placed by hand under
         ' row 8 (hours per day): the LMF box one box-height plus 5 px lower, and the voltage box
         ' one further box-height plus 5 px below that.
@@ -1265,8 +1262,6 @@ Public Class CloParametersPanel
 
         Me.co2CTextBox.Location = New Point(Me.voltageCTextBox.Location.X + Me.voltageCTextBox.Width + Me.lmfLabel.Width + Me.intervalLMFLabel.Width + 65 + 22, Me.voltageCTextBox.Location.Y)
 
-
-        lmfWidth2 = (maintenanceFactorLabel.Height - Me.lmfLabel.Height) / 2 + 2
 
         ' gap interval 
         Me.lmfLabel.Location = New Point(Me.lmfCTextBox.Location.X + Me.lmfCTextBox.Width + 5, Me.lmfCTextBox.Location.Y)

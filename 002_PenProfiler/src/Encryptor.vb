@@ -13,7 +13,7 @@ Public Class Encryptor
     ''' </summary>
     ''' <returns>New generated key by string.</returns>
     Public Shared Function GenerateKey() As String
-        Dim desProvider As DESCryptoServiceProvider = CType(DES.Create(), DESCryptoServiceProvider)
+        Dim desProvider As DES = DES.Create()
         Return System.Text.Encoding.GetEncoding(28591).GetString(desProvider.Key)
     End Function
 
@@ -35,9 +35,8 @@ Public Class Encryptor
 
                 Dim cryptoStream As CryptoStream = New CryptoStream(writer, tdes.CreateEncryptor, _
                             CryptoStreamMode.Write)
-                Dim formatter As BinaryFormatter = Nothing
                 Dim sc As StreamingContext = New StreamingContext(StreamingContextStates.File)
-                formatter = New BinaryFormatter(Nothing, sc)
+                Dim formatter As BinaryFormatter = New BinaryFormatter(Nothing, sc)
 
                 Using sw As StreamWriter = New StreamWriter(cryptoStream)
                     formatter.Serialize(sw.BaseStream, data)

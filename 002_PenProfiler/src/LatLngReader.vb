@@ -117,12 +117,12 @@ Public Class LatLngReader
         Dim LatChoice As LatLongItem
         ' Holds because LatLongItem raises MyClick with itself as sender.
         LatChoice = CType(sender, LatLongItem)
-        Dim evt As EventArgs = New NewCoordinateEventArgs(LatChoice.MyLatDegree, _
+        Dim evt As New NewCoordinateEventArgs(LatChoice.MyLatDegree, _
                                                             LatChoice.MyLatSeconds, _
                                                             LatChoice.MyLongDegree, _
                                                             LatChoice.MyLongSeconds, _
                                                             LatChoice.MyUTC)
-        RaiseEvent MyValue(Me, CType(evt, NewCoordinateEventArgs))
+        RaiseEvent MyValue(Me, evt)
     End Sub
 
 
