@@ -1,6 +1,5 @@
 Option Explicit On
 
-Imports ralroTix.Windows.Forms
 Imports System.Security.Principal
 Imports System.ComponentModel
 Imports System.Net.NetworkInformation
@@ -196,7 +195,7 @@ Partial Public Class QuanorexUpdateManager
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub bw_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles showDialogThread.DoWork
-        ' The sole purpose of this thread is to display the DialogBox in order to not stuck on the ralrotix.windows.forms.dll dialog.showdialog
+        ' The sole purpose of this thread is to display the DialogBox in order to not stuck on the System.Windows.Forms.dll dialog.showdialog
         MsgBox.MyShowDialog(_owner)
     End Sub
 
