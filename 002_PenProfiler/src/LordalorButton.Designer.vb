@@ -104,7 +104,7 @@ Partial Class LordalorButton
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.White
         Me.Controls.Add(Me.Panel2)
-        Me.Name = "QuabeLor_LordalorButton"
+        Me.Name = "LordalorButton"
         Me.Size = New System.Drawing.Size(155, 33)
         Me.Panel1.ResumeLayout(False)
         Me.Panel2.ResumeLayout(False)

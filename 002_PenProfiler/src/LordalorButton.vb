@@ -311,7 +311,7 @@ Public Class LordalorButton
         Label1.AutoSize = False
     End Sub
 
-    Private Sub QuabeLor_LordalorButton_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
+    Private Sub LordalorButton_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
         Handler_UpdateLayout()
     End Sub
 

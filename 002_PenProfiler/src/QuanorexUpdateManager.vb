@@ -194,7 +194,7 @@ Partial Public Class QuanorexUpdateManager
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub bw_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles showDialogThread.DoWork
+    Private Sub ShowDialogThread_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles showDialogThread.DoWork
         ' The sole purpose of this thread is to display the DialogBox in order to not stuck on the System.Windows.Forms.dll dialog.showdialog
         MsgBox.MyShowDialog(_owner)
     End Sub
