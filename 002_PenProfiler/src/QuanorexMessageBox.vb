@@ -296,16 +296,15 @@ Public Class QuanorexMessageBox
     Public Sub EventHandlerButtonTextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _
             button1.TextChanged, button2.TextChanged
         Dim buttonMinWidth As Integer
-        Dim buttonsMarginTop As Integer
+        Dim button2MinWidth As Integer
         Dim buttonsPadding As Integer
 
         ' Both buttons get the same minimum width: the wider of the two measured texts plus 40.
-        ' For texts measuring 50 and 70 px, both minimums become 110. buttonsMarginTop only holds
-        ' button2's measured width here.
+        ' For texts measuring 50 and 70 px, both minimums become 110.
         buttonMinWidth = TextRenderer.MeasureText(button1.Text, button1.Font).Width + 40
-        buttonsMarginTop = TextRenderer.MeasureText(button2.Text, button2.Font).Width + 40
-        If (buttonsMarginTop > buttonMinWidth) Then
-            buttonMinWidth = buttonsMarginTop
+        button2MinWidth = TextRenderer.MeasureText(button2.Text, button2.Font).Width + 40
+        If (button2MinWidth > buttonMinWidth) Then
+            buttonMinWidth = button2MinWidth
         End If
         button1.MinimumWidth = buttonMinWidth
         button2.MinimumWidth = buttonMinWidth
@@ -368,8 +367,8 @@ Public Class ButtonClickedEventArgs
     ''' <summary>
     ''' Index is 1 for button1 and 2 for button2.
     ''' </summary>
-    Sub New(ByVal _index As Integer)
-        Me._index = _index
+    Sub New(ByVal index As Integer)
+        _index = index
     End Sub
 End Class
 #End Region
