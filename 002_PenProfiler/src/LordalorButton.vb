@@ -154,7 +154,7 @@ Public Class LordalorButton
                     Case LordalorButtonType.DefaultType
                         BackColor = Color.White
                     Case LordalorButtonType.Toolbar
-                        BackColor = Color.FromArgb(CType(230, Byte), CType(54, Byte), CType(44, Byte))
+                        BackColor = Color.FromArgb(230, 54, 44)
                 End Select
                 ' The images are switched before relayout so that the end piece is sized for the
                 ' new type.
@@ -227,7 +227,7 @@ Public Class LordalorButton
         PictureBox1.Image = images(_buttonType).DownArrowImg
         Panel1.BackgroundImage = images(_buttonType).DownLabelImg
         PictureBox2.Image = images(_buttonType).DownLabelRightImg
-        Label1.ForeColor = Color.FromArgb(CType(231, Byte), CType(55, Byte), CType(45, Byte))
+        Label1.ForeColor = Color.FromArgb(231, 55, 45)
         ResumeLayout()
     End Sub
 
@@ -252,7 +252,7 @@ Public Class LordalorButton
         PictureBox1.Image = images(_buttonType).DownArrowImg
         Panel1.BackgroundImage = images(_buttonType).DownLabelImg
         PictureBox2.Image = images(_buttonType).DownLabelRightImg
-        Label1.ForeColor = Color.FromArgb(CType(231, Byte), CType(55, Byte), CType(45, Byte))
+        Label1.ForeColor = Color.FromArgb(231, 55, 45)
         ResumeLayout()
     End Sub
 
@@ -262,7 +262,7 @@ Public Class LordalorButton
         PictureBox1.Image = images(_buttonType).ClickedArrowImg
         Panel1.BackgroundImage = images(_buttonType).ClickedLabelImg
         PictureBox2.Image = images(_buttonType).ClickedLabelRightImg
-        Label1.ForeColor = Color.FromArgb(CType(231, Byte), CType(55, Byte), CType(45, Byte))
+        Label1.ForeColor = Color.FromArgb(231, 55, 45)
         ResumeLayout()
     End Sub
 
