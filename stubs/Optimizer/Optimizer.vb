@@ -96,11 +96,11 @@ Module Optimizer
         Dim hours As Double = Num(Need(opt, "--hours"), "--hours")
         Dim years As Integer = CInt(Num(Need(opt, "--years"), "--years"))
         Dim lmf As Double = Num(Need(opt, "--lmf"), "--lmf")
-        Dim mfYears As Double = Num(Opt1(opt, "--mf-years", years.ToString(Inv)), "--mf-years")
-        Dim kco2 As Double = Num(Opt1(opt, "--kco2", "0.53"), "--kco2")
-        Dim voltage As Double = Num(Opt1(opt, "--voltage", "230"), "--voltage")
-        Dim pf As Double = Num(Opt1(opt, "--pf", "0.95"), "--pf")
-        Dim dimming As Boolean = Opt1(opt, "--dimming", "no").ToLowerInvariant() = "yes"
+        Dim mfYears As Double = Num(ArgOrDefault(opt, "--mf-years", years.ToString(Inv)), "--mf-years")
+        Dim kco2 As Double = Num(ArgOrDefault(opt, "--kco2", "0.53"), "--kco2")
+        Dim voltage As Double = Num(ArgOrDefault(opt, "--voltage", "230"), "--voltage")
+        Dim pf As Double = Num(ArgOrDefault(opt, "--pf", "0.95"), "--pf")
+        Dim dimming As Boolean = ArgOrDefault(opt, "--dimming", "no").ToLowerInvariant() = "yes"
         If years < 1 OrElse years > CloOutData.ABSOLUTE_MAX_YEARS Then Throw New ArgumentException("--years must be 1 to " & CloOutData.ABSOLUTE_MAX_YEARS)
         If lmf <= 0 OrElse lmf > 1 Then Throw New ArgumentException("--lmf must be above 0 and at most 1")
         If hours <= 0 OrElse hours > 24 Then Throw New ArgumentException("--hours must be above 0 and at most 24")
@@ -108,8 +108,8 @@ Module Optimizer
 
         Dim req As New OptmizerRequest
         req.ProjectName = Need(opt, "--project")
-        req.Indirizzo = Opt1(opt, "--address", "")
-        req.ProductCode = Opt1(opt, "--code", "")
+        req.Indirizzo = ArgOrDefault(opt, "--address", "")
+        req.ProductCode = ArgOrDefault(opt, "--code", "")
         req.Flux = CUShort(flux)
         req.TColor = CInt(Num(Need(opt, "--tcolor"), "--tcolor"))
         req.TAmb = CSByte(Num(Need(opt, "--tamb"), "--tamb"))
@@ -126,10 +126,10 @@ Module Optimizer
         req.c02Constant = kco2
         req.Enec = CInt(voltage)
         req.Dimmeration = dimming
-        req.OpticID = Opt1(opt, "--optic", "1")
+        req.OpticID = ArgOrDefault(opt, "--optic", "1")
         If opt.ContainsKey("--optic-desc") Then req.OpticDesc = opt("--optic-desc")
-        req.dbVersion = New Version(Opt1(opt, "--db-version", "2.3"))
-        req.IDLang = Opt1(opt, "--lang", "en")
+        req.dbVersion = New Version(ArgOrDefault(opt, "--db-version", "2.3"))
+        req.IDLang = ArgOrDefault(opt, "--lang", "en")
         req.LedLifeTime = CInt(hours * 365 * years)
         req.Economic = True
         req.type_alg = "CLO"
@@ -170,7 +170,7 @@ Module Optimizer
             info.Init()
             info.City = req.ProjectName
             info.Address = req.Indirizzo
-            info.Note = Opt1(opt, "--note", "")
+            info.Note = ArgOrDefault(opt, "--note", "")
             items.Add(req.myProfileFile)
             ' The place item as the program saves it after the dimming editor's Ok: longitude and
             ' offset inverted (InvertiCoordinateMAC), the form MappointFile.Rome() stores.
@@ -183,7 +183,7 @@ Module Optimizer
 
         Dim dir As String = Path.GetDirectoryName(Path.GetFullPath(outFile))
         If Not Directory.Exists(dir) Then Directory.CreateDirectory(dir)
-        Encryptor.EncryptFile(outFile, items, Text.Encoding.ASCII.GetBytes(Opt1(opt, "--key", PROGRAM_KEY)))
+        Encryptor.EncryptFile(outFile, items, Text.Encoding.ASCII.GetBytes(ArgOrDefault(opt, "--key", PROGRAM_KEY)))
 
         Console.WriteLine("{0}: project '{1}', {2} line(s), {3} solutions, dimming {4}", outFile, req.ProjectName, lines.Count, solutions.Count, If(dimming, "yes", "no"))
         For Each s As OptmizerSolution In solutions
@@ -315,7 +315,7 @@ Module Optimizer
         Return opt(k)
     End Function
 
-    Private Function Opt1(ByVal opt As Dictionary(Of String, String), ByVal k As String, ByVal def As String) As String
+    Private Function ArgOrDefault(ByVal opt As Dictionary(Of String, String), ByVal k As String, ByVal def As String) As String
         Return If(opt.ContainsKey(k), opt(k), def)
     End Function
 
