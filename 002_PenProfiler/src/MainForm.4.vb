@@ -15,8 +15,6 @@ Imports System.Windows.Forms
 Imports System.Drawing.Drawing2D
 
 Imports CForms
-Imports GlassButtonNamespace
-Imports quanorexCommonLanguage
 Imports ralroTix
 
 #End Region

@@ -2,8 +2,6 @@ Imports System.Drawing
 Imports System.Xml.Schema
 Imports System.Windows.Forms
 Imports System.Timers
-Imports UsbPenProfiler
-Imports UsbPenProfiler.StatusCode.StatusCodeBytes
 
 Imports ralroTix
 

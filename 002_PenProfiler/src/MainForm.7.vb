@@ -1,11 +1,9 @@
 Imports ralroTix
-Imports ralroTix.CForms
 Imports System.Drawing.Drawing2D
 Imports System.Drawing.Imaging
 Imports System.Resources
 Imports ralroTix.UsbPenProfiler
 Imports System.Threading
-Imports ralroTix.UsbPenProfiler.Utility
 Imports System.Runtime.InteropServices
 
 Partial Public Class MainForm

@@ -1,15 +1,8 @@
 Imports System.ComponentModel
 Imports System.Threading
 Imports CForms
-Imports Corrections.Text
-Imports NativeUtils
 Imports ralroTix
 Imports MultiTrackbar
-Imports PenProfiler.dsWeb
-Imports PenProfiler.dsWeb.CloParametersWS_dt
-Imports PenProfiler.dsWeb.MMP_dt
-Imports PenProfiler.dsWeb.TempoNotte
-Imports PenProfiler.dsWeb.UpgradeCLOInfo_dt
 Imports Microsoft.Win32.SafeHandles
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
