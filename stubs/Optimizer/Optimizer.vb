@@ -5,7 +5,7 @@
 ' the program's Encryptor with the program's key over a BinaryFormatter ArrayList whose item 0 is
 ' an OptmizerSaveConfigRequest (the OptmizerRequest and the Solution array), followed, with
 ' dimming, by the profile, the location and the AdditionalInfo, as the program itself saves a CLO
-' configuration (MainForm.4.vb, MainForm.ArchiveFiles.vb SaveFile).
+' configuration (MainForm.PhaseTimer.vb, MainForm.ArchiveFiles.vb SaveFile).
 '
 ' The figures come from plain formulae, per product line and per kind (economic, efficient), each
 ' kind with its own efficacy eta (lm/W); P_full is the line's full power (W):
