@@ -52,12 +52,12 @@ Partial Public Class MainForm
                     ' A False return is reported as a busy pen. As in the save phase, the window
                     ' is disabled before a pen phase is requested, so it has to be re-enabled on
                     ' this path.
-                    Using vb6mode As QuanorexMessageBox = New QuanorexMessageBox
-                        vb6mode.Msg = StrPenDriveBusy(CurrentLanguage)
-                        vb6mode.Mode = QuanorexDialogMode.SimpleDialog
-                        vb6mode.StartPosition = FormStartPosition.CenterParent
-                        vb6mode.Header = StrWarning(CurrentLanguage)
-                        vb6mode.ShowDialog(Me)
+                    Using busyDialog As QuanorexMessageBox = New QuanorexMessageBox
+                        busyDialog.Msg = StrPenDriveBusy(CurrentLanguage)
+                        busyDialog.Mode = QuanorexDialogMode.SimpleDialog
+                        busyDialog.StartPosition = FormStartPosition.CenterParent
+                        busyDialog.Header = StrWarning(CurrentLanguage)
+                        busyDialog.ShowDialog(Me)
                     End Using
 
                     EnableCurrentWindow(True)
@@ -533,12 +533,12 @@ Partial Public Class MainForm
                 If penDrive.Erase() Then
                     Lstatus.Text = StrErase(CurrentLanguage)
                 Else
-                    Using vb6mode As QuanorexMessageBox = New QuanorexMessageBox
-                        vb6mode.Msg = StrPenDriveBusy(CurrentLanguage)
-                        vb6mode.Mode = QuanorexDialogMode.SimpleDialog
-                        vb6mode.StartPosition = FormStartPosition.CenterParent
-                        vb6mode.Header = StrWarning(CurrentLanguage)
-                        vb6mode.ShowDialog(Me)
+                    Using busyDialog As QuanorexMessageBox = New QuanorexMessageBox
+                        busyDialog.Msg = StrPenDriveBusy(CurrentLanguage)
+                        busyDialog.Mode = QuanorexDialogMode.SimpleDialog
+                        busyDialog.StartPosition = FormStartPosition.CenterParent
+                        busyDialog.Header = StrWarning(CurrentLanguage)
+                        busyDialog.ShowDialog(Me)
                     End Using
                     EnableCurrentWindow(True)
                 End If
@@ -550,12 +550,12 @@ Partial Public Class MainForm
                 If penDrive.WriteAsync(configName.ConfigNameToWrite, Myprofiles, MyMappoint, MyDiff, MyDeltaFromSunset, cloConfig, selectedCloResultIndex, mode, True) Then
                     UpdateStatus(EnumStatus.ST_WRITE_DEFAULT)
                 Else
-                    Using vb6mode As QuanorexMessageBox = New QuanorexMessageBox
-                        vb6mode.Msg = StrPenDriveBusy(CurrentLanguage)
-                        vb6mode.Mode = QuanorexDialogMode.SimpleDialog
-                        vb6mode.StartPosition = FormStartPosition.CenterParent
-                        vb6mode.Header = StrWarning(CurrentLanguage)
-                        vb6mode.ShowDialog(Me)
+                    Using busyDialog As QuanorexMessageBox = New QuanorexMessageBox
+                        busyDialog.Msg = StrPenDriveBusy(CurrentLanguage)
+                        busyDialog.Mode = QuanorexDialogMode.SimpleDialog
+                        busyDialog.StartPosition = FormStartPosition.CenterParent
+                        busyDialog.Header = StrWarning(CurrentLanguage)
+                        busyDialog.ShowDialog(Me)
                     End Using
                     EnableCurrentWindow(True)
                 End If
@@ -567,12 +567,12 @@ Partial Public Class MainForm
                 If penDrive.WriteAsync(configName.ConfigNameToWrite, Myprofiles, MyMappoint, MyDiff, MyDeltaFromSunset, cloConfig, selectedCloResultIndex, mode, True) Then
                     UpdateStatus(EnumStatus.ST_WRITE_DEFAULT)
                 Else
-                    Using vb6mode As QuanorexMessageBox = New QuanorexMessageBox
-                        vb6mode.Msg = StrPenDriveBusy(CurrentLanguage)
-                        vb6mode.Mode = QuanorexDialogMode.SimpleDialog
-                        vb6mode.StartPosition = FormStartPosition.CenterParent
-                        vb6mode.Header = StrWarning(CurrentLanguage)
-                        vb6mode.ShowDialog(Me)
+                    Using busyDialog As QuanorexMessageBox = New QuanorexMessageBox
+                        busyDialog.Msg = StrPenDriveBusy(CurrentLanguage)
+                        busyDialog.Mode = QuanorexDialogMode.SimpleDialog
+                        busyDialog.StartPosition = FormStartPosition.CenterParent
+                        busyDialog.Header = StrWarning(CurrentLanguage)
+                        busyDialog.ShowDialog(Me)
                     End Using
                     EnableCurrentWindow(True)
                 End If
@@ -581,12 +581,12 @@ Partial Public Class MainForm
                 If penDrive.WriteAsync(configName.ConfigNameToWrite, Myprofiles, MyMappoint, MyDiff, MyDeltaFromSunset, cpiConfig, selectedCloResultIndex, mode, True) Then
                     UpdateStatus(EnumStatus.ST_WRITE_DEFAULT)
                 Else
-                    Using vb6mode As QuanorexMessageBox = New QuanorexMessageBox
-                        vb6mode.Msg = StrPenDriveBusy(CurrentLanguage)
-                        vb6mode.Mode = QuanorexDialogMode.SimpleDialog
-                        vb6mode.StartPosition = FormStartPosition.CenterParent
-                        vb6mode.Header = StrWarning(CurrentLanguage)
-                        vb6mode.ShowDialog(Me)
+                    Using busyDialog As QuanorexMessageBox = New QuanorexMessageBox
+                        busyDialog.Msg = StrPenDriveBusy(CurrentLanguage)
+                        busyDialog.Mode = QuanorexDialogMode.SimpleDialog
+                        busyDialog.StartPosition = FormStartPosition.CenterParent
+                        busyDialog.Header = StrWarning(CurrentLanguage)
+                        busyDialog.ShowDialog(Me)
                     End Using
                     EnableCurrentWindow(True)
                 End If
@@ -595,12 +595,12 @@ Partial Public Class MainForm
                 If penDrive.WriteAsync(configName.ConfigNameToWrite, Myprofiles, MyMappoint, MyDiff, MyDeltaFromSunset, cloConfigEff, selectedCloResultIndex, mode, True) Then
                     UpdateStatus(EnumStatus.ST_WRITE_DEFAULT)
                 Else
-                    Using vb6mode As QuanorexMessageBox = New QuanorexMessageBox
-                        vb6mode.Msg = StrPenDriveBusy(CurrentLanguage)
-                        vb6mode.Mode = QuanorexDialogMode.SimpleDialog
-                        vb6mode.StartPosition = FormStartPosition.CenterParent
-                        vb6mode.Header = StrWarning(CurrentLanguage)
-                        vb6mode.ShowDialog(Me)
+                    Using busyDialog As QuanorexMessageBox = New QuanorexMessageBox
+                        busyDialog.Msg = StrPenDriveBusy(CurrentLanguage)
+                        busyDialog.Mode = QuanorexDialogMode.SimpleDialog
+                        busyDialog.StartPosition = FormStartPosition.CenterParent
+                        busyDialog.Header = StrWarning(CurrentLanguage)
+                        busyDialog.ShowDialog(Me)
                     End Using
                     EnableCurrentWindow(True)
                 End If
@@ -609,12 +609,12 @@ Partial Public Class MainForm
                 If penDrive.WriteAsync(configName.ConfigNameToWrite, Myprofiles, MyMappoint, MyDiff, MyDeltaFromSunset, cpiConfigEff, selectedCloResultIndex, mode, True) Then
                     UpdateStatus(EnumStatus.ST_WRITE_DEFAULT)
                 Else
-                    Using vb6mode As QuanorexMessageBox = New QuanorexMessageBox
-                        vb6mode.Msg = StrPenDriveBusy(CurrentLanguage)
-                        vb6mode.Mode = QuanorexDialogMode.SimpleDialog
-                        vb6mode.StartPosition = FormStartPosition.CenterParent
-                        vb6mode.Header = StrWarning(CurrentLanguage)
-                        vb6mode.ShowDialog(Me)
+                    Using busyDialog As QuanorexMessageBox = New QuanorexMessageBox
+                        busyDialog.Msg = StrPenDriveBusy(CurrentLanguage)
+                        busyDialog.Mode = QuanorexDialogMode.SimpleDialog
+                        busyDialog.StartPosition = FormStartPosition.CenterParent
+                        busyDialog.Header = StrWarning(CurrentLanguage)
+                        busyDialog.ShowDialog(Me)
                     End Using
                     EnableCurrentWindow(True)
                 End If

@@ -11,39 +11,39 @@ Partial Public Class MainForm
 #Region " Window Section "
 #Region " Window Management "
 
-    Private Shared Function ManageLabelText(ByVal l As Label, ByVal s As String) As String
-        Dim c As String = ""
-        Dim d As Integer = 1
-        l.Text = c
-        ' Read while the text is empty, so this is the height of one line; d counts lines from 1.
-        Dim e As Integer = l.PreferredHeight
-        Dim v As String = s
-        Dim f(), g() As String
-        Dim n, o As String
-        f = v.Split(New Char() {" "c, ControlChars.Tab})
-        For Each o In f
-            Dim w As String = o
-            g = w.Split(New String() {vbLf, vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
-            If g.Length = 0 Then Continue For
-            n = c & " " & g(0)
+    Private Shared Function ManageLabelText(ByVal label As Label, ByVal text As String) As String
+        Dim wrapped As String = ""
+        Dim lineCount As Integer = 1
+        label.Text = wrapped
+        ' Read while the text is empty, so this is the height of one line; lineCount counts lines from 1.
+        Dim lineHeight As Integer = label.PreferredHeight
+        Dim textCopy As String = text
+        Dim words(), parts() As String
+        Dim candidate, word As String
+        words = textCopy.Split(New Char() {" "c, ControlChars.Tab})
+        For Each word In words
+            Dim wordCopy As String = word
+            parts = wordCopy.Split(New String() {vbLf, vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+            If parts.Length = 0 Then Continue For
+            candidate = wrapped & " " & parts(0)
             ' A word wider than the label still goes on its own line unbroken.
-            If TextRenderer.MeasureText(n, l.Font).Width >= l.Width Then
-                c = c & vbCrLf & g(0)
-                d += 1
+            If TextRenderer.MeasureText(candidate, label.Font).Width >= label.Width Then
+                wrapped = wrapped & vbCrLf & parts(0)
+                lineCount += 1
             Else
-                c = n
+                wrapped = candidate
             End If
-            If g.Length = 2 Then
-                c = c & vbCrLf & g(1)
-                d += 1
+            If parts.Length = 2 Then
+                wrapped = wrapped & vbCrLf & parts(1)
+                lineCount += 1
             End If
         Next
-        If c.Length > 0 AndAlso c(c.Length - 1) = " "c Then
-            c = c.Substring(0, c.Length - 1)
+        If wrapped.Length > 0 AndAlso wrapped(wrapped.Length - 1) = " "c Then
+            wrapped = wrapped.Substring(0, wrapped.Length - 1)
         End If
         ' The label's Text is left empty; the caller gets the wrapped text as the return value.
-        l.Height = e * d
-        Return c
+        label.Height = lineHeight * lineCount
+        Return wrapped
     End Function
 
     Private Sub EnableCurrentWindow(ByVal val As Boolean)
@@ -90,107 +90,107 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' Returns the mean output over one night as a fraction of full power. Each interval's level is
-    ''' mapped from 0-255 to a rounded 0-100 percent and weighted by its minutes. With f = 600: 120
+    ''' mapped from 0-255 to a rounded 0-100 percent and weighted by its minutes. With nightMinutes = 600: 120
     ''' min at 255 (100), 300 min at 128 (50), and the last at 64 (25) for the remaining 180 min
     ''' give (12000 + 15000 + 4500) / 60000 = 0.525.
     ''' </summary>
     Private Function CalcCloDimmerationConsumption(ByVal data As CloOutData) As Double
-        Dim c As Double
-        Dim d As Boolean
-        Dim e As Integer
+        Dim consumption As Double
+        Dim nightFilled As Boolean
+        Dim elapsed As Integer
         ' Average lit minutes per night, from yearly burning hours: 4000 h gives CInt(4000 / 365 *
-        ' 60) = 658. It must be above zero, as every result is divided by f * 100.
-        Dim f As Integer = CInt(data.YearData(1).YearHours / 365.0 * 60.0)
-        c = 0.0
-        e = 0
-        d = False
+        ' 60) = 658. It must be above zero, as every result is divided by nightMinutes * 100.
+        Dim nightMinutes As Integer = CInt(data.YearData(1).YearHours / 365.0 * 60.0)
+        consumption = 0.0
+        elapsed = 0
+        nightFilled = False
         If cloConfig.Dimmeration Then
-            Dim g As Integer
-            Dim l() As Double
-            Dim n, o, p, q, r, s, t, u, v, w, x, y, z As Integer
+            Dim i As Integer
+            Dim dailyConsumption() As Double
+            Dim minutesPerDay, firstDuration, sunIntervalCount, interval, middle, lastDuration, midnightToSunrise, sunsetToMidnight, beforeMidnight, afterMidnight, duration, intervalCount, intervalDuration As Integer
             ' A negative first duration selects the sun-relative branch. That branch computes one
             ' value per entry of MyDiff and averages them. ComposeSunFiles is called before those
             ' arrays are read.
             If Myprofiles(0).MinuteDuration(0) < 0 Then
                 ComposeSunFiles()
-                n = 1440
-                ReDim l(MyDiff.Length - 1)
-                For g = 0 To l.Length - 1
-                    l(g) = 0.0
+                minutesPerDay = 1440
+                ReDim dailyConsumption(MyDiff.Length - 1)
+                For i = 0 To dailyConsumption.Length - 1
+                    dailyConsumption(i) = 0.0
                 Next
-                For g = 0 To MyDiff.Length - 1
-                    u = MyDeltaFromSunset(g)
-                    t = n - MyDiff(g) - u
-                    v = 0
-                    w = 0
+                For i = 0 To MyDiff.Length - 1
+                    sunsetToMidnight = MyDeltaFromSunset(i)
+                    midnightToSunrise = minutesPerDay - MyDiff(i) - sunsetToMidnight
+                    beforeMidnight = 0
+                    afterMidnight = 0
                     ' The high bit of IntervalNum is masked off; the rest is the interval count.
-                    p = Myprofiles(0).IntervalNum And Not &H80
-                    For r = 1 To p - 2
-                        If Myprofiles(0).MinuteDuration(r) < 0 Then
-                            v += Math.Abs(Myprofiles(0).MinuteDuration(r))
+                    sunIntervalCount = Myprofiles(0).IntervalNum And Not &H80
+                    For middle = 1 To sunIntervalCount - 2
+                        If Myprofiles(0).MinuteDuration(middle) < 0 Then
+                            beforeMidnight += Math.Abs(Myprofiles(0).MinuteDuration(middle))
                         Else
-                            w += Math.Abs(Myprofiles(0).MinuteDuration(r))
+                            afterMidnight += Math.Abs(Myprofiles(0).MinuteDuration(middle))
                         End If
                     Next
                     ' The first interval's length is the day's offset from sunset minus the middle
                     ' intervals whose durations are stored as negative.
-                    o = u - v
-                    s = t - w
-                    e = 0
-                    d = False
-                    For q = 0 To p - 1
-                        If Not (q = p - 1) And Not d Then
-                            If q = 0 Then
-                                x = o
+                    firstDuration = sunsetToMidnight - beforeMidnight
+                    lastDuration = midnightToSunrise - afterMidnight
+                    elapsed = 0
+                    nightFilled = False
+                    For interval = 0 To sunIntervalCount - 1
+                        If Not (interval = sunIntervalCount - 1) And Not nightFilled Then
+                            If interval = 0 Then
+                                duration = firstDuration
                             Else
-                                x = Math.Abs(Myprofiles(0).MinuteDuration(q))
+                                duration = Math.Abs(Myprofiles(0).MinuteDuration(interval))
                             End If
-                            e += x
+                            elapsed += duration
                             ' Once the running total passes the night length, this interval is cut
-                            ' to fit and d is set. Every later interval, the last included, then
-                            ' adds f - e = 0 minutes.
-                            If e > f Then
-                                x = x - (e - f)
-                                e = f
-                                d = True
+                            ' to fit and nightFilled is set. Every later interval, the last included, then
+                            ' adds nightMinutes - elapsed = 0 minutes.
+                            If elapsed > nightMinutes Then
+                                duration = duration - (elapsed - nightMinutes)
+                                elapsed = nightMinutes
+                                nightFilled = True
                             End If
-                            l(g) += CInt(Myprofiles(0).DimmingValue(q) * 100 / 255.0) * x
+                            dailyConsumption(i) += CInt(Myprofiles(0).DimmingValue(interval) * 100 / 255.0) * duration
                         Else
                             ' The last interval's stored duration is not used here; it takes
                             ' whatever remains of the night.
-                            l(g) += CInt(Myprofiles(0).DimmingValue(q) * 100 / 255.0) * (f - e)
+                            dailyConsumption(i) += CInt(Myprofiles(0).DimmingValue(interval) * 100 / 255.0) * (nightMinutes - elapsed)
                         End If
                     Next
-                    l(g) /= f * 100
+                    dailyConsumption(i) /= nightMinutes * 100
                 Next
-                c = 0.0
-                For g = 0 To l.Length - 1
-                    c += l(g)
+                consumption = 0.0
+                For i = 0 To dailyConsumption.Length - 1
+                    consumption += dailyConsumption(i)
                 Next
-                c /= l.Length
+                consumption /= dailyConsumption.Length
             Else
-                y = Myprofiles(0).IntervalNum And Not &H80
-                For g = 0 To y - 1
-                    If Not (g = y - 1) And Not d Then
-                        z = Myprofiles(0).MinuteDuration(g)
-                        e += Myprofiles(0).MinuteDuration(g)
-                        If e > f Then
-                            z = Myprofiles(0).MinuteDuration(g) - (e - f)
-                            e = f
-                            d = True
+                intervalCount = Myprofiles(0).IntervalNum And Not &H80
+                For i = 0 To intervalCount - 1
+                    If Not (i = intervalCount - 1) And Not nightFilled Then
+                        intervalDuration = Myprofiles(0).MinuteDuration(i)
+                        elapsed += Myprofiles(0).MinuteDuration(i)
+                        If elapsed > nightMinutes Then
+                            intervalDuration = Myprofiles(0).MinuteDuration(i) - (elapsed - nightMinutes)
+                            elapsed = nightMinutes
+                            nightFilled = True
                         End If
-                        c += CInt(Myprofiles(0).DimmingValue(g) * 100 / 255.0) * z
+                        consumption += CInt(Myprofiles(0).DimmingValue(i) * 100 / 255.0) * intervalDuration
                     Else
-                        c += CInt(Myprofiles(0).DimmingValue(g) * 100 / 255.0) * (f - e)
+                        consumption += CInt(Myprofiles(0).DimmingValue(i) * 100 / 255.0) * (nightMinutes - elapsed)
                     End If
                 Next
-                c /= f * 100
+                consumption /= nightMinutes * 100
             End If
         Else
             ' Without dimming the lamp runs at full power all night.
-            c = 1.0
+            consumption = 1.0
         End If
-        Return c
+        Return consumption
     End Function
 #End Region
 #End Region
