@@ -88,9 +88,9 @@ Partial Public Class MainForm
                     ' The row just added is the last one, so Count() - 1 addresses it. This must
                     ' run after Add.
                     useResult = cloResultsTable.GetUsbButtonControl(cloResultsTable.Count() - 1)
-                    ' DirectCast raises InvalidCastException for a control that is not a
+                    ' GetProductCodeLinkLabel raises InvalidCastException for a control that is not a
                     ' LinkLabel. Nothing passes through and is checked below.
-                    Dim productCodeLabel As LinkLabel = DirectCast(cloResultsTable.GetProductCodeLinkLabel(cloResultsTable.Count() - 1), LinkLabel)
+                    Dim productCodeLabel As LinkLabel = cloResultsTable.GetProductCodeLinkLabel(cloResultsTable.Count() - 1)
                     If useResult IsNot Nothing Then
                         ' Every row of the 488 layout writes through WriteCloOnUsb, whatever its
                         ' variant.
@@ -142,7 +142,7 @@ Partial Public Class MainForm
                     cloResultTypeAlg.Add("CPI")
 
                     useResult = cloResultsTable.GetUsbButtonControl(cloResultsTable.Count() - 1)
-                    Dim productCodeLabel As LinkLabel = DirectCast(cloResultsTable.GetProductCodeLinkLabel(cloResultsTable.Count() - 1), LinkLabel)
+                    Dim productCodeLabel As LinkLabel = cloResultsTable.GetProductCodeLinkLabel(cloResultsTable.Count() - 1)
                     If useResult IsNot Nothing Then
                         AddHandler useResult.Click, AddressOf Me.WriteCloOnUsb
                         AddHandler useResult.GotFocus, AddressOf bUSB_GotFocus
@@ -185,7 +185,7 @@ Partial Public Class MainForm
                     cloResultTypeAlg.Add("STANDARD")
 
                     useResult = cloResultsTable.GetUsbButtonControl(cloResultsTable.Count() - 1)
-                    Dim productCodeLabel As LinkLabel = DirectCast(cloResultsTable.GetProductCodeLinkLabel(cloResultsTable.Count() - 1), LinkLabel)
+                    Dim productCodeLabel As LinkLabel = cloResultsTable.GetProductCodeLinkLabel(cloResultsTable.Count() - 1)
                     If useResult IsNot Nothing Then
                         AddHandler useResult.Click, AddressOf Me.WriteCloOnUsb
                         AddHandler useResult.GotFocus, AddressOf bUSB_GotFocus
@@ -276,7 +276,7 @@ Partial Public Class MainForm
                     cloResultTypeAlg.Add("CLO_ECO")
 
                     useResult = cloResultsTable.GetUsbButtonControl(cloResultsTable.Count() - 1)
-                    Dim productCodeLabel As LinkLabel = DirectCast(cloResultsTable.GetProductCodeLinkLabel(cloResultsTable.Count() - 1), LinkLabel)
+                    Dim productCodeLabel As LinkLabel = cloResultsTable.GetProductCodeLinkLabel(cloResultsTable.Count() - 1)
                     If useResult IsNot Nothing Then
                         ' ECO CLO rows write through WriteCloEcoOnUsb, not WriteCloOnUsb.
                         AddHandler useResult.Click, AddressOf Me.WriteCloEcoOnUsb
@@ -346,7 +346,7 @@ Partial Public Class MainForm
                     cloResultTypeAlg.Add("CPI_ECO")
 
                     useResult = cloResultsTable.GetUsbButtonControl(cloResultsTable.Count() - 1)
-                    Dim productCodeLabel As LinkLabel = DirectCast(cloResultsTable.GetProductCodeLinkLabel(cloResultsTable.Count() - 1), LinkLabel)
+                    Dim productCodeLabel As LinkLabel = cloResultsTable.GetProductCodeLinkLabel(cloResultsTable.Count() - 1)
                     If useResult IsNot Nothing Then
                         ' CPI ECO rows write through WriteCpiEcoOnUsb.
                         AddHandler useResult.Click, AddressOf Me.WriteCpiEcoOnUsb
@@ -405,7 +405,7 @@ Partial Public Class MainForm
                     cloResultTypeAlg.Add("STANDARD_ECO")
 
                     useResult = cloResultsTable.GetUsbButtonControl(cloResultsTable.Count() - 1)
-                    Dim productCodeLabel As LinkLabel = DirectCast(cloResultsTable.GetProductCodeLinkLabel(cloResultsTable.Count() - 1), LinkLabel)
+                    Dim productCodeLabel As LinkLabel = cloResultsTable.GetProductCodeLinkLabel(cloResultsTable.Count() - 1)
                     If useResult IsNot Nothing Then
                         AddHandler useResult.Click, AddressOf Me.WriteCloOnUsb
                         AddHandler useResult.GotFocus, AddressOf bUSB_GotFocus
@@ -480,7 +480,7 @@ Partial Public Class MainForm
                     cloResultTypeAlg.Add("CLO_EFF")
 
                     useResult = cloResultsTable.GetUsbButtonControl(cloResultsTable.Count() - 1)
-                    Dim productCodeLabel As LinkLabel = DirectCast(cloResultsTable.GetProductCodeLinkLabel(cloResultsTable.Count() - 1), LinkLabel)
+                    Dim productCodeLabel As LinkLabel = cloResultsTable.GetProductCodeLinkLabel(cloResultsTable.Count() - 1)
                     If useResult IsNot Nothing Then
                         ' EFF CLO rows write through WriteCloEffOnUsb.
                         AddHandler useResult.Click, AddressOf Me.WriteCloEffOnUsb
@@ -548,7 +548,7 @@ Partial Public Class MainForm
                     cloResultTypeAlg.Add("CPI_EFF")
 
                     useResult = cloResultsTable.GetUsbButtonControl(cloResultsTable.Count() - 1)
-                    Dim productCodeLabel As LinkLabel = DirectCast(cloResultsTable.GetProductCodeLinkLabel(cloResultsTable.Count() - 1), LinkLabel)
+                    Dim productCodeLabel As LinkLabel = cloResultsTable.GetProductCodeLinkLabel(cloResultsTable.Count() - 1)
                     If useResult IsNot Nothing Then
                         ' EFF CPI rows write through WriteCpiEffOnUsb.
                         AddHandler useResult.Click, AddressOf Me.WriteCpiEffOnUsb
@@ -604,7 +604,7 @@ Partial Public Class MainForm
                     cloResultTypeAlg.Add("STANDARD_EFF")
 
                     useResult = cloResultsTable.GetUsbButtonControl(cloResultsTable.Count() - 1)
-                    Dim productCodeLabel As LinkLabel = DirectCast(cloResultsTable.GetProductCodeLinkLabel(cloResultsTable.Count() - 1), LinkLabel)
+                    Dim productCodeLabel As LinkLabel = cloResultsTable.GetProductCodeLinkLabel(cloResultsTable.Count() - 1)
                     If useResult IsNot Nothing Then
                         AddHandler useResult.Click, AddressOf Me.WriteCloOnUsb
                         AddHandler useResult.GotFocus, AddressOf bUSB_GotFocus

@@ -17,13 +17,11 @@ Partial Public Class MainForm
         label.Text = wrapped
         ' Read while the text is empty, so this is the height of one line; lineCount counts lines from 1.
         Dim lineHeight As Integer = label.PreferredHeight
-        Dim textCopy As String = text
         Dim words(), parts() As String
         Dim candidate, word As String
-        words = textCopy.Split(New Char() {" "c, ControlChars.Tab})
+        words = text.Split(New Char() {" "c, ControlChars.Tab})
         For Each word In words
-            Dim wordCopy As String = word
-            parts = wordCopy.Split(New String() {vbLf, vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+            parts = word.Split(New String() {vbLf, vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
             If parts.Length = 0 Then Continue For
             candidate = wrapped & " " & parts(0)
             ' A word wider than the label still goes on its own line unbroken.
