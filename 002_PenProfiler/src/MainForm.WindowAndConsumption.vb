@@ -122,7 +122,7 @@ Partial Public Class MainForm
                     beforeMidnight = 0
                     afterMidnight = 0
                     ' The high bit of IntervalNum is masked off; the rest is the interval count.
-                    sunIntervalCount = Myprofiles(0).IntervalNum And Not &H80
+                    sunIntervalCount = Myprofiles(0).IntervalNum And Not ProfileFile.MIDNIGHT_MSK
                     For middle = 1 To sunIntervalCount - 2
                         If Myprofiles(0).MinuteDuration(middle) < 0 Then
                             beforeMidnight += Math.Abs(Myprofiles(0).MinuteDuration(middle))
@@ -167,7 +167,7 @@ Partial Public Class MainForm
                 Next
                 consumption /= dailyConsumption.Length
             Else
-                intervalCount = Myprofiles(0).IntervalNum And Not &H80
+                intervalCount = Myprofiles(0).IntervalNum And Not ProfileFile.MIDNIGHT_MSK
                 For i = 0 To intervalCount - 1
                     If Not (i = intervalCount - 1) And Not nightFilled Then
                         intervalDuration = Myprofiles(0).MinuteDuration(i)
