@@ -406,24 +406,24 @@ Partial Public Class MainForm
 			If Path.GetExtension(f) = CONF_EXT Then
 				Try
 
-					If Not dummy Is Nothing Then
-						dummy.Clear()
+					If Not fileObjects Is Nothing Then
+						fileObjects.Clear()
 					End If
-					LoadFile(f, dummy, encrypted, key)
+					LoadFile(f, fileObjects, encrypted, key)
 
 					Dim c As AdditionalInfo = New AdditionalInfo
 					c.Init()
 					Dim index As Integer
 					If Tipo = "Streetware" Then
-						Dim saveConfig As OptmizerSaveConfigRequest = DirectCast(dummy(0), OptmizerSaveConfigRequest)
+						Dim saveConfig As OptmizerSaveConfigRequest = DirectCast(fileObjects(0), OptmizerSaveConfigRequest)
 						c.City = saveConfig.OptmizerInput.ProjectName
 						c.Address = saveConfig.OptmizerInput.Indirizzo
 						index = 100
 					ElseIf Tipo = "Standard" Then
 						index = 5
 					End If
-					If dummy.Count() > index Then
-						c = CType(dummy(index), AdditionalInfo)
+					If fileObjects.Count() > index Then
+						c = CType(fileObjects(index), AdditionalInfo)
 					End If
 
 					d.Rows.Add(Path.GetFileNameWithoutExtension(f), Tipo, c.City, c.Address, c.Note)

@@ -11,10 +11,10 @@ Partial Public Class MainForm
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             Dim fileName As String = OpenFileDialog1.FileName
             ' Cleared first because the check fills the same list.
-            dummy.Clear()
+            fileObjects.Clear()
             ' Files that pass the encrypted check go to the optimizer loader. Anything else is
             ' treated as a plain profile file, and mode is switched before loading it.
-            If CheckEncryptedFile(fileName, dummy, True, key) Then
+            If CheckEncryptedFile(fileName, fileObjects, True, key) Then
                 LoadCloConfigFileDlg(fileName)
             Else
                 mode = UsbPenProfiler.ConfigType.STANDARD_PROFILE
@@ -36,30 +36,30 @@ Partial Public Class MainForm
     Private Sub LoadCloConfigFile(ByVal filename As String)
         Try
             modificationEnabled = False
-            dummy.Clear()
+            fileObjects.Clear()
             Myprofiles.Initialize()
-            LoadFile(filename, dummy, False, key)
+            LoadFile(filename, fileObjects, False, key)
             configName.ConfigName = filename
             Dim count As Integer = 0
-            Dim cloSaveData As CloSaveData = dummy(count)
+            Dim cloSaveData As CloSaveData = fileObjects(count)
             count += 1
             cloConfig = cloSaveData.CloConfig
             cloConfigEff = cloSaveData.CloConfig
             cloPanelMode = cloSaveData.CloPanelMode
             count = 1
-            Dim cpiSavedData As CloSaveData = dummy(count)
+            Dim cpiSavedData As CloSaveData = fileObjects(count)
             count += 1
             cpiConfig = cpiSavedData.CloConfig
             cpiConfigEff = cpiSavedData.CloConfig
             count = 2
-            Dim cpiBasicSavedData As CloSaveData = dummy(count)
+            Dim cpiBasicSavedData As CloSaveData = fileObjects(count)
             count += 1
             cpiBasicConfig = cpiBasicSavedData.CloConfig
             cpiBasicConfigEff = cpiBasicSavedData.CloConfig
             If cloConfig.Dimmeration Then
-                Myprofiles(0) = dummy(count)
+                Myprofiles(0) = fileObjects(count)
                 count += 1
-                MyMappoint = dummy(count)
+                MyMappoint = fileObjects(count)
                 count += 1
                 ComposeSunFiles()
                 ' mode changes only for dimming files; otherwise it keeps its previous value.
@@ -112,9 +112,9 @@ Partial Public Class MainForm
         Try
             CoordinateInvertite = False
             modificationEnabled = False
-            dummy.Clear()
+            fileObjects.Clear()
             Myprofiles.Initialize()
-            LoadFile(pathfilename, dummy, True, key)
+            LoadFile(pathfilename, fileObjects, True, key)
             Dim Lines As String()
             Dim configFileName As String
             configFileName = System.IO.Path.GetFileNameWithoutExtension(pathfilename)
@@ -125,7 +125,7 @@ Partial Public Class MainForm
 
             ' Item 0 must be an OptmizerSaveConfigRequest. Only UnmatchedDbVersionException is
             ' handled here, so a wrong type or any other failure propagates to the caller.
-            Dim saveRequest As OptmizerSaveConfigRequest = dummy(0)
+            Dim saveRequest As OptmizerSaveConfigRequest = fileObjects(0)
             InputParam = saveRequest.OptmizerInput
             Solution = saveRequest.Solution
             TipoSave = saveRequest.TipoSave
@@ -386,8 +386,8 @@ Partial Public Class MainForm
             ' read from the items that follow the request, in the order the save writes them; the
             ' place is stored with its signs inverted.
             If saveRequest.OptmizerInput.Dimmeration Then
-                Myprofiles(0) = dummy(1)
-                MyMappoint = dummy(2)
+                Myprofiles(0) = fileObjects(1)
+                MyMappoint = fileObjects(2)
                 InvertiCoordinateMAC(True)
                 ComposeSunFiles()
                 mode = UsbPenProfiler.ConfigType.PROFILED_CLO
@@ -445,19 +445,19 @@ Partial Public Class MainForm
         Try
             ' Reset so the state from a previously loaded file does not carry over.
             CoordinateInvertite = False
-            dummy.Clear()
+            fileObjects.Clear()
             ' Plain profile files are read without a key.
-            LoadFile(filename, dummy, False, Nothing)
+            LoadFile(filename, fileObjects, False, Nothing)
             Dim Vecchio As Boolean
             Vecchio = False
             ' With midnight mode off, a file is accepted only if profiles 0 to 2 start with a
             ' non-negative duration and profile 3 starts with a negative one. Any other layout is
             ' rejected as incompatible. With midnight mode on, this check is skipped.
             If penDrive.MidnightModeEnabled = False Then
-                If CType(dummy(0), ProfileFile).MinuteDuration(0) < 0 Then Vecchio = True
-                If CType(dummy(1), ProfileFile).MinuteDuration(0) < 0 Then Vecchio = True
-                If CType(dummy(2), ProfileFile).MinuteDuration(0) < 0 Then Vecchio = True
-                If CType(dummy(3), ProfileFile).MinuteDuration(0) >= 0 Then Vecchio = True
+                If CType(fileObjects(0), ProfileFile).MinuteDuration(0) < 0 Then Vecchio = True
+                If CType(fileObjects(1), ProfileFile).MinuteDuration(0) < 0 Then Vecchio = True
+                If CType(fileObjects(2), ProfileFile).MinuteDuration(0) < 0 Then Vecchio = True
+                If CType(fileObjects(3), ProfileFile).MinuteDuration(0) >= 0 Then Vecchio = True
             End If
 
             If Vecchio Then
@@ -477,7 +477,7 @@ Partial Public Class MainForm
             ' file.
             If penDrive.CloModeEnabled = False Then
                 For i As Integer = 0 To 3
-                    Dim myProfile As ProfileFile = dummy(i)
+                    Dim myProfile As ProfileFile = fileObjects(i)
                     ' Bit 7 of IntervalNum is masked off and is not part of the count: 131 gives 3
                     ' intervals, and so does 3.
                     For j As Integer = 0 To (myProfile.IntervalNum And Not (1 << 7)) - 1
@@ -498,11 +498,11 @@ Partial Public Class MainForm
             ' The name and profiles are taken only after every compatibility check has passed.
             configName.ConfigName = System.IO.Path.GetFileNameWithoutExtension(filename)
             ' Items 0 to 3 are the four profiles and item 4 is the map point.
-            Myprofiles(0) = dummy(0)
-            Myprofiles(1) = dummy(1)
-            Myprofiles(2) = dummy(2)
-            Myprofiles(3) = dummy(3)
-            MyMappoint = dummy(4)
+            Myprofiles(0) = fileObjects(0)
+            Myprofiles(1) = fileObjects(1)
+            Myprofiles(2) = fileObjects(2)
+            Myprofiles(3) = fileObjects(3)
+            MyMappoint = fileObjects(4)
             ' Files created before the first instant or after the second have their coordinates
             ' inverted; files created inside that window are used as stored. The creation time
             ' comes from the file system, not from the file's contents.

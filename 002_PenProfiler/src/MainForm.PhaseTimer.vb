@@ -117,34 +117,34 @@ Partial Public Class MainForm
                             End If
                         End If
                         form.Dispose()
-                        ' dummy is exactly the list handed to SaveFile, in this order: optimizer
+                        ' fileObjects is exactly the list handed to SaveFile, in this order: optimizer
                         ' request (CLO modes), first profile, the other three profiles (standard
                         ' only), mappoint, additional info. Code that reads these files back has
                         ' to follow the same order.
-                        dummy.Clear()
+                        fileObjects.Clear()
                         If IsCloMode() Then
                             Dim optReq As New OptmizerSaveConfigRequest
                             optReq.OptmizerInput = InputParam
                             optReq.Solution = Solution
                             optReq.TipoSave = TipoSave
-                            dummy.Add(optReq)
+                            fileObjects.Add(optReq)
                         End If
                         ' Only STANDARD_PROFILE and PROFILED_CLO store profile data.
                         ' STANDARD_PROFILE stores all four profiles and PROFILED_CLO only the
                         ' first. Any other mode saves only the optimizer request, or an empty list
                         ' when not in CLO mode.
                         If mode = ConfigType.STANDARD_PROFILE Or mode = ConfigType.PROFILED_CLO Then
-                            dummy.Add(Myprofiles(0))
+                            fileObjects.Add(Myprofiles(0))
                             If mode = ConfigType.STANDARD_PROFILE Then
-                                dummy.Add(Myprofiles(1))
-                                dummy.Add(Myprofiles(2))
-                                dummy.Add(Myprofiles(3))
+                                fileObjects.Add(Myprofiles(1))
+                                fileObjects.Add(Myprofiles(2))
+                                fileObjects.Add(Myprofiles(3))
                             End If
-                            dummy.Add(MyMappoint)
-                            dummy.Add(MyAdditionalInfo)
+                            fileObjects.Add(MyMappoint)
+                            fileObjects.Add(MyAdditionalInfo)
                         End If
 
-                        SaveFile(configName.ConfigName, dummy)
+                        SaveFile(configName.ConfigName, fileObjects)
                         LconfigName.Text = configName.ConfigName
                         ConfigModified = False
                     End If

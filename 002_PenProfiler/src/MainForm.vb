@@ -223,7 +223,7 @@ Partial Public Class MainForm
     ''' </summary>
     Private Const MINUTE_GRANA As Integer = 10
     Private Myprofiles As ralroTix.ProfileFile()
-    Private dummy As ArrayList
+    Private fileObjects As ArrayList
     Private MyMappoint As ralroTix.MappointFile
     Private MyMappointBck As ralroTix.MappointFile
     Private MyAdditionalInfo As AdditionalInfo
@@ -275,7 +275,7 @@ Partial Public Class MainForm
         first = True
         appVersion = Reflection.Assembly.GetExecutingAssembly().GetName().Version
         mySize = Me.Size
-        dummy = New ArrayList
+        fileObjects = New ArrayList
         cloResultIndex = New ArrayList
         cloResultTypeAlg = New ArrayList
         quanorexTabs = {quanorexTab1, quanorexTab2, quanorexTab3, quanorexTab4, quanorexTab5}
